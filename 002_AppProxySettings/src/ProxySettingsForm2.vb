@@ -1,0 +1,206 @@
+Option Explicit On
+
+''' <summary>
+''' プロキシサーバ設定
+''' </summary>
+Public Class ProxySettingsForm2
+
+    ''' <summary>
+    ''' Setting_EVVAVOProxy holds the values last loaded or saved, for the unsaved-change check on
+    ''' closing.
+    ''' </summary>
+    Dim P143 As New RegistrySettings
+    Dim Setting_EVVAVOProxy As RegistrySettings.SettingsData
+
+    Private Sub Form_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
+        Me.Icon = AppIcons.ar()
+        Me.Text = Me.Text.Replace(My.Resources.WinText2, My.Application.Info.Version.ToString)
+        PrevVisible()
+    End Sub
+
+    Private Sub Form_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+        ' Any difference between the last loaded or saved values and the controls counts as
+        ' unsaved, including text not trimmed yet.
+        If Setting_EVVAVOProxy.IsEnabled <> ChkProxyUse.Checked Or _
+           Setting_EVVAVOProxy.Name <> TxtAddress.Text Or _
+           Setting_EVVAVOProxy.Source <> TxtPort.Text Or _
+           Setting_EVVAVOProxy.Version <> TxtUserName.Text Or _
+           Setting_EVVAVOProxy.Url <> TxtPassword.Text Or _
+           Setting_EVVAVOProxy.Filter <> TxtAddress2.Text Or _
+           Setting_EVVAVOProxy.Label <> TxtPort2.Text Or _
+           Setting_EVVAVOProxy.Detail <> TxtUserName2.Text Or _
+           Setting_EVVAVOProxy.Note <> TxtPassword2.Text Then
+            ' Answering No cancels the close and keeps the edits on screen.
+            If MessageBox.Show(My.Resources.Message19, Me.Text, MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.No Then
+                e.Cancel = True
+                Exit Sub
+            End If
+        End If
+    End Sub
+
+    Private Sub BtnEnd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnEnd.Click
+        Me.Close()
+    End Sub
+
+    Private Sub BtnSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnSave.Click
+        If CheckData1() = False Then Exit Sub
+        P143.SaveSettings(ChkProxyUse.Checked, TxtAddress.Text, TxtPort.Text, TxtUserName.Text, TxtPassword.Text, True, TxtAddress2.Text, TxtPort2.Text, TxtUserName2.Text, TxtPassword2.Text)
+        MessageBox.Show(My.Resources.Message18, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Information)
+        ' The snapshot is refreshed only after a successful save, so closing right after saving
+        ' asks nothing.
+        Setting_EVVAVOProxy.IsEnabled = ChkProxyUse.Checked
+        Setting_EVVAVOProxy.Name = TxtAddress.Text
+        Setting_EVVAVOProxy.Source = TxtPort.Text
+        Setting_EVVAVOProxy.Version = TxtUserName.Text
+        Setting_EVVAVOProxy.Url = TxtPassword.Text
+        Setting_EVVAVOProxy.Filter = TxtAddress2.Text
+        Setting_EVVAVOProxy.Label = TxtPort2.Text
+        Setting_EVVAVOProxy.Detail = TxtUserName2.Text
+        Setting_EVVAVOProxy.Note = TxtPassword2.Text
+    End Sub
+
+    Private Sub ChkProxyUse_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ChkProxyUse.CheckedChanged
+        PrevConfigFunc(ChkProxyUse.Checked)
+    End Sub
+
+    Private Sub TxtPort_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TxtPort.KeyPress, TxtPort2.KeyPress
+        ' Only the digits 0 to 9 and backspace are let through; every other typed character is
+        ' discarded.
+        If (e.KeyChar < Microsoft.VisualBasic.ChrW(48) Or e.KeyChar > Microsoft.VisualBasic.ChrW(57)) And e.KeyChar <> Microsoft.VisualBasic.ChrW(8) Then
+            e.Handled = True
+            Exit Sub
+        End If
+    End Sub
+
+
+    ''' <summary>
+    ''' データの読み込み
+    ''' </summary>
+    Private Sub PrevVisible()
+
+        ' The path must be set before LoadSettings reads the stored values.
+        P143.RegistryPath = ProductInfo.ArchiveFilePath
+
+        'プロキシサーバー情報の読み込み
+        P143.LoadSettings(Setting_EVVAVOProxy.IsEnabled, Setting_EVVAVOProxy.Name, Setting_EVVAVOProxy.Source, Setting_EVVAVOProxy.Version, Setting_EVVAVOProxy.Url, Setting_EVVAVOProxy.IsActive, Setting_EVVAVOProxy.Filter, Setting_EVVAVOProxy.Label, Setting_EVVAVOProxy.Detail, Setting_EVVAVOProxy.Note, Setting_EVVAVOProxy.Level)
+        ' Setting Checked raises CheckedChanged only when the value changes, so PrevConfigFunc is
+        ' also called explicitly below to cover an unchanged state.
+        ChkProxyUse.Checked = Setting_EVVAVOProxy.IsEnabled
+        TxtAddress.Text = Setting_EVVAVOProxy.Name
+        TxtPort.Text = Setting_EVVAVOProxy.Source
+        TxtUserName.Text = Setting_EVVAVOProxy.Version
+        TxtPassword.Text = Setting_EVVAVOProxy.Url
+        TxtAddress2.Text = Setting_EVVAVOProxy.Filter
+        TxtPort2.Text = Setting_EVVAVOProxy.Label
+        TxtUserName2.Text = Setting_EVVAVOProxy.Detail
+        TxtPassword2.Text = Setting_EVVAVOProxy.Note
+
+        '有効・無効の制御
+        PrevConfigFunc(ChkProxyUse.Checked)
+
+    End Sub
+
+    ''' <summary>
+    ''' 画面上の有効・無効を変更する
+    ''' </summary>
+    Private Sub PrevConfigFunc(ByVal Visibled As Boolean)
+
+        TxtAddress.Enabled = Visibled
+        TxtPort.Enabled = Visibled
+        TxtUserName.Enabled = Visibled
+        TxtPassword.Enabled = Visibled
+
+        TxtAddress2.Enabled = Visibled
+        TxtPort2.Enabled = Visibled
+        TxtUserName2.Enabled = Visibled
+        TxtPassword2.Enabled = Visibled
+
+    End Sub
+
+    ''' <summary>
+    ''' 入力データのチェック
+    ''' </summary>
+    Private Function CheckData1() As Boolean
+
+        'プロキシを使用しなければ、保存へ
+        If ChkProxyUse.Checked = False Then Return True
+
+        '値の前処理　先頭と末尾の空白を取り除く
+        TxtAddress.Text = Trim(TxtAddress.Text)
+        ' Trimmed text is written back to the boxes, so the saved values and the change snapshot
+        ' match what is shown. This runs only when the proxy is on.
+        TxtPort.Text = Trim(TxtPort.Text)
+        TxtUserName.Text = Trim(TxtUserName.Text)
+        TxtPassword.Text = Trim(TxtPassword.Text)
+        TxtAddress2.Text = Trim(TxtAddress2.Text)
+        TxtPort2.Text = Trim(TxtPort2.Text)
+        TxtUserName2.Text = Trim(TxtUserName2.Text)
+        TxtPassword2.Text = Trim(TxtPassword2.Text)
+
+        '1つ目が全て入力済みで、2つ目に入力が無ければ、保存へ
+        If TxtAddress.Text <> "" And _
+           TxtPort.Text <> "" And _
+           TxtUserName.Text <> "" And _
+           TxtPassword.Text <> "" And _
+           TxtAddress2.Text = "" And _
+           TxtPort2.Text = "" And _
+           TxtUserName2.Text = "" And _
+           TxtPassword2.Text = "" Then
+            ' A complete HTTP group with a fully blank HTTPS group is accepted, so HTTPS may be
+            ' left unset; a partly filled HTTPS group must be completed.
+            Return True
+        End If
+
+        ' 1 means the missing field is in the HTTP group, 2 in the HTTPS group.
+        Dim BTab As Integer = 1
+        Dim TempText As String = ""
+
+
+        '入力文字が無い項目があるかをチェック　1つ目
+        If TxtAddress.Text = "" Then
+            ' Only the first empty field is reported, checked in the order address, port, user
+            ' name, password.
+            TempText = LblAddress.Text
+        ElseIf TxtPort.Text = "" Then
+            TempText = LblPort.Text
+        ElseIf TxtUserName.Text = "" Then
+            TempText = LblUserName.Text
+        ElseIf TxtPassword.Text = "" Then
+            TempText = LblPassword.Text
+        Else
+            '入力文字が無い項目があるかをチェック　2つ目
+            BTab = 2
+            If TxtAddress2.Text = "" Then
+                TempText = LblAddress2.Text
+            ElseIf TxtPort2.Text = "" Then
+                TempText = LblPort2.Text
+            ElseIf TxtUserName2.Text = "" Then
+                TempText = LblUserName2.Text
+            ElseIf TxtPassword2.Text = "" Then
+                TempText = LblPassword2.Text
+            Else
+                ' Both groups are complete.
+                Return True
+            End If
+        End If
+
+        Dim msgText As String
+
+        Select Case BTab
+            Case 1
+                msgText = GrpProxy1.Text
+            Case 2
+                msgText = GrpProxy2.Text
+        End Select
+        ' The message is the group title, then Message2, then the field label, then dx().
+        msgText = msgText + My.Resources.Message2
+        msgText = msgText + TempText
+        msgText = msgText + UiStrings.dx()
+
+        MessageBox.Show(msgText, _
+                        Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+        Return False
+
+    End Function
+
+End Class
