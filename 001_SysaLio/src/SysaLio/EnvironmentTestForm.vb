@@ -66,6 +66,46 @@ Public Class EnvironmentTestForm
 
     End Sub
     ''' <summary>
+    ''' サーバーへの接続をチェックし、結果を画面とログに書き出す
+    ''' </summary>
+    Private Sub EnvironmentCheck()
+        Dim WebProxyObj As System.Net.WebProxy = GetProxy()
+        System.Net.ServicePointManager.Expect100Continue = _proxyRegistry.GetExpect100Continue()
+        ''ユーザーエージェントがファイルにあれば送る
+        Dim strUserAgent As String = GetUserAgentFromFile(System.IO.Path.Combine(str_ExportFilePath, str_ExportFileName))
+        If strUserAgent <> "" Then _ServerIF.UserAgent = strUserAgent
+
+        Dim blRetried As Boolean = False
+        Do
+            _ServerIF.Proxy = WebProxyObj
+            If WebProxyObj Is Nothing Then
+                WriteCheckResult("プロキシ：使用しない")
+            Else
+                WriteCheckResult("プロキシ：" & WebProxyObj.Address.ToString())
+            End If
+            Try
+                WriteCheckResult("接続成功：" & _ServerIF.ConnectionChk())
+                Exit Do
+            Catch ex As Exception
+                WriteCheckResult("接続エラー：" & ex.Message)
+                ''第二プロキシがあれば、切り替えてもう一度だけ試す
+                If blRetried OrElse proxyAppInfo.Use = False OrElse String.IsNullOrEmpty(proxyAppInfo.Address2) Then Exit Do
+                blRetried = True
+                WebProxyObj = GetProxy(True)
+            End Try
+        Loop
+        bl_Completed = True
+    End Sub
+
+    ''' <summary>
+    ''' チェック結果を1行、画面とログに書き出す
+    ''' </summary>
+    Private Sub WriteCheckResult(ByVal str As String)
+        TxtCheckResult.AppendText(str & vbCrLf)
+        LogDevice(str & vbCrLf)
+    End Sub
+
+    ''' <summary>
     ''' プロキシの情報を取得し、WebProxy型で返す
     ''' </summary>
     Private Function GetProxy(Optional ByVal blForceChange As Boolean = False) As System.Net.WebProxy
@@ -133,14 +173,13 @@ Public Class EnvironmentTestForm
     ''' <param name="Str">保存する文章</param>
     ''' <returns>保存に成功した場合はTrue(失敗した場合Catchが返す)</returns>
     ''' <remarks></remarks>
-    Public Function SaveUserAgentFile(ByVal SavePath As String, ByVal Str As String) As Boolean
+    Public Function SaveUserAgentFile(ByVal SavePath As String, ByVal Str As String) As String
         Try
             ' False overwrites any existing file. This UTF-8 encoding writes a byte order mark at
             ' the start.
             Dim swLog As New System.IO.StreamWriter(SavePath, False, System.Text.Encoding.GetEncoding("UTF-8"))
             swLog.Write(Str)
             swLog.Close()
-            ' The string "True" converts back to True for the Boolean result.
             SaveUserAgentFile = CStr(True)
         Catch ex As Exception
             SaveUserAgentFile = CStr(ex.Message)
@@ -154,7 +193,7 @@ Public Class EnvironmentTestForm
     ''' <param name="GetUserAgent">ユーザーエージェントを格納する変数</param>
     ''' <returns>ファイルの読み込みに成功した場合はTrue(失敗した場合Catchが返す)</returns>
     ''' <remarks></remarks>
-    Public Function ReadUserAgentFile(ByVal FilePath As String, ByRef GetUserAgent As String) As Boolean
+    Public Function ReadUserAgentFile(ByVal FilePath As String, ByRef GetUserAgent As String) As String
 
         Dim strFilePaht As String
 
