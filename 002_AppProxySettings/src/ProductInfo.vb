@@ -2,7 +2,7 @@
 ''' クライアント環境設定で利用する定数、定義を外部クラスに定義する
 ''' </summary>
 Friend Class ProductInfo
-    Inherits ProductBase
+    Inherits EvvavoLicenseAdmin.Constants
 
 #Region "定数"
 

@@ -44,7 +44,7 @@ Partial Class ProxySettingsForm
         Me.ChkProxyUse.Name = "ChkProxyUse"
         Me.ChkProxyUse.Size = New System.Drawing.Size(130, 16)
         Me.ChkProxyUse.TabIndex = 0
-        Me.ChkProxyUse.Text = "プロキシを使用しない"
+        Me.ChkProxyUse.Text = "プロキシを使用する"
         Me.ChkProxyUse.UseVisualStyleBackColor = True
         '
         'LblAddress

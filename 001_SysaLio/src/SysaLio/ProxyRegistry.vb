@@ -5,7 +5,7 @@ Namespace SysaLio
 ''' </summary>
 Public Class ProxyRegistry
     Private m_RegistryKey As String '実際のレジストリキー
-    Private Const Expect100Continue As String = "Expect100Continue" ' Expect：100 Continueヘッダー設定
+    Friend Const Expect100Continue As String = "Expect100Continue" ' Expect：100 Continueヘッダー設定
 
     '対象となるレジストリキーを設定／取得
     Public Property RegistryKey() As String
