@@ -129,13 +129,16 @@ Public Class AppProxySettingsTests
     End Sub
 
     <Fact>
-    Public Sub ProxyScreenSavesOnlyWithAddressPortAndAuthenticatedUserAndDropsTheSecondProxy()
+    Public Sub ProxyScreenNamesTheBlankFieldOrSavesAndDropsTheSecondProxy()
         Settings().SaveSettings(True, "proxy1", "1", "", "", False, "proxy2", "8443", "u2", "p2")
         Dim seen As List(Of String) = Nothing
         OnUiThread(Sub()
                        seen = AnswerDialogs(DialogResult.OK)
                        Using form As New App.ProxySettings.ProxySettingsForm
                            form.Show()
+                           form.TxtAddress.Text = ""
+                           form.BtnSave.PerformClick()
+                           form.TxtAddress.Text = "proxy1"
                            form.TxtPort.Text = " "
                            form.BtnSave.PerformClick()
                            form.TxtPort.Text = "8080"
@@ -146,7 +149,7 @@ Public Class AppProxySettingsTests
                            form.BtnSave.PerformClick()
                        End Using
                    End Sub)
-        Assert.Equal({"ＰＯＲＴを入力してください。", "ユーザ名を入力してください。", "設定を保存しました。"}, seen)
+        Assert.Equal({"アドレスを入力してください。", "ＰＯＲＴを入力してください。", "ユーザ名を入力してください。", "設定を保存しました。"}, seen)
         Dim d = Stored()
         Assert.Equal({"proxy1", "8080", "user", ""}, {d.Name, d.Source, d.Version, d.Url})
         Assert.True(d.IsActive)
