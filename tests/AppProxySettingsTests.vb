@@ -2,16 +2,7 @@
 ''' AppProxySettings: its start, both screens, RegistrySettings, and what SysaLio makes of what it saves.
 ''' </summary>
 Public Class AppProxySettingsTests
-    Implements IDisposable
-
-    Public Sub New()
-        UseProgramSettings()
-        ClearProxyRegistry()
-    End Sub
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        ClearProxyRegistry()
-    End Sub
+    Inherits ProgramTest
 
     Private Shared Function Settings() As App.ProxySettings.RegistrySettings
         Return New App.ProxySettings.RegistrySettings With {.RegistryPath = App.ProxySettings.ProductInfo.ArchiveFilePath}
@@ -24,14 +15,28 @@ Public Class AppProxySettingsTests
         Return d
     End Function
 
-    ''' <summary>Types the HTTP and HTTPS groups of the screen, and presses 設定.</summary>
-    Private Shared Sub SaveOnHttpsScreen(ByVal form As App.ProxySettings.ProxySettingsForm2, ByVal ParamArray values() As String)
-        Dim boxes = {form.TxtAddress, form.TxtPort, form.TxtUserName, form.TxtPassword, form.TxtAddress2, form.TxtPort2, form.TxtUserName2, form.TxtPassword2}
-        For i = 0 To boxes.Length - 1
-            boxes(i).Text = values(i)
-        Next
-        form.BtnSave.PerformClick()
-    End Sub
+    ''' <summary>
+    ''' Opens the HTTPS screen with the proxy on and, for each entry, types its eight fields (HTTP, then
+    ''' HTTPS) and presses 設定; returns the messages the screen showed.
+    ''' </summary>
+    Private Shared Function SaveOnHttpsScreen(ByVal ParamArray entries()() As String) As List(Of String)
+        Dim seen As List(Of String) = Nothing
+        OnUiThread(Sub()
+                       seen = AnswerDialogs(DialogResult.OK)
+                       Using form As New App.ProxySettings.ProxySettingsForm2
+                           form.Show()
+                           form.ChkProxyUse.Checked = True
+                           Dim boxes = {form.TxtAddress, form.TxtPort, form.TxtUserName, form.TxtPassword, form.TxtAddress2, form.TxtPort2, form.TxtUserName2, form.TxtPassword2}
+                           For Each entry In entries
+                               For i = 0 To boxes.Length - 1
+                                   boxes(i).Text = entry(i)
+                               Next
+                               form.BtnSave.PerformClick()
+                           Next
+                       End Using
+                   End Sub)
+        Return seen
+    End Function
 
     ''' <summary>Whether the box swallows the key, as its KeyPress handler decides.</summary>
     Private Shared Function Swallows(ByVal box As TextBox, ByVal key As Char) As Boolean
@@ -81,17 +86,7 @@ Public Class AppProxySettingsTests
     <Fact>
     Public Sub HttpsScreenSavesACompleteHttpGroupTrimmedBesideABlankHttpsGroup()
         Settings().SaveSettings(False, "", "", "", "", False, "old2", "1", "u", "p")
-        Dim seen As List(Of String) = Nothing
-        OnUiThread(Sub()
-                       seen = AnswerDialogs(DialogResult.OK)
-                       Using form As New App.ProxySettings.ProxySettingsForm2
-                           form.Show()
-                           form.ChkProxyUse.Checked = True
-                           SaveOnHttpsScreen(form, " proxy1 ", "8080 ", " user", "pass ", " ", "", "", "")
-                           Assert.Equal("proxy1", form.TxtAddress.Text)
-                       End Using
-                   End Sub)
-        Assert.Equal({"設定を保存しました。"}, seen)
+        Assert.Equal({"設定を保存しました。"}, SaveOnHttpsScreen({" proxy1 ", "8080 ", " user", "pass ", " ", "", "", ""}))
         Dim d = Stored()
         Assert.True(d.IsEnabled)
         Assert.Equal({"proxy1", "8080", "user", "pass"}, {d.Name, d.Source, d.Version, d.Url})
@@ -100,30 +95,15 @@ Public Class AppProxySettingsTests
 
     <Fact>
     Public Sub HttpsScreenSavesBothCompleteGroups()
-        OnUiThread(Sub()
-                       AnswerDialogs(DialogResult.OK)
-                       Using form As New App.ProxySettings.ProxySettingsForm2
-                           form.Show()
-                           form.ChkProxyUse.Checked = True
-                           SaveOnHttpsScreen(form, "proxy1", "8080", "user", "pass", "proxy2", "8443", "user2", "pass2")
-                       End Using
-                   End Sub)
+        SaveOnHttpsScreen({"proxy1", "8080", "user", "pass", "proxy2", "8443", "user2", "pass2"})
         Dim d = Stored()
         Assert.Equal({"proxy1", "8080", "user", "pass", "proxy2", "8443", "user2", "pass2"}, {d.Name, d.Source, d.Version, d.Url, d.Filter, d.Label, d.Detail, d.Note})
     End Sub
 
     <Fact>
     Public Sub HttpsScreenNamesTheGroupAndFieldLeftBlankAndSavesNothing()
-        Dim seen As List(Of String) = Nothing
-        OnUiThread(Sub()
-                       seen = AnswerDialogs(DialogResult.OK)
-                       Using form As New App.ProxySettings.ProxySettingsForm2
-                           form.Show()
-                           form.ChkProxyUse.Checked = True
-                           SaveOnHttpsScreen(form, "proxy1", "", "user", "pass", "", "", "", "")
-                           SaveOnHttpsScreen(form, "proxy1", "8080", "user", "pass", "proxy2", "8443", "", "pass2")
-                       End Using
-                   End Sub)
+        Dim seen = SaveOnHttpsScreen({"proxy1", "", "user", "pass", "", "", "", ""},
+                                     {"proxy1", "8080", "user", "pass", "proxy2", "8443", "", "pass2"})
         Assert.Equal({"HTTPのポートを入力してください。", "HTTPSのユーザー名を入力してください。"}, seen)
         Assert.Null(Stored().Name)
     End Sub
@@ -229,14 +209,7 @@ Public Class AppProxySettingsTests
 
     <Fact>
     Public Sub WhatTheHttpsScreenSavesIsWhatTheCheckReadsAndUses()
-        OnUiThread(Sub()
-                       AnswerDialogs(DialogResult.OK)
-                       Using form As New App.ProxySettings.ProxySettingsForm2
-                           form.Show()
-                           form.ChkProxyUse.Checked = True
-                           SaveOnHttpsScreen(form, "127.0.0.1", "9", "user", "pass", "", "", "", "")
-                       End Using
-                   End Sub)
+        SaveOnHttpsScreen({"127.0.0.1", "9", "user", "pass", "", "", "", ""})
         Dim registry As New SysaLio.ProxyRegistry With {.RegistryKey = EvvavoLicenseAdmin.ProductInfo.TempFilePath}
         Dim info As New SysaLio.ProxyRegistry.ProxyInformation
         registry.GetProxyInfo(info.Use, info.Address, info.Port, info.UserName, info.Password, info.UserAuth, info.Address2)

@@ -3,20 +3,14 @@
 ''' the program's App.config.
 ''' </summary>
 Public Class ServerIFTests
-    Implements IDisposable
+    Inherits ProgramTest
 
-    Private ReadOnly serverAddress As Uri
+    Private ReadOnly serverAddress As New Uri(Global.My.MySettings.Default.EnvironmentTest_evvavo_ServerIF)
     Private server As StandIn.ServerIF
 
-    Public Sub New()
-        UseProgramSettings()
-        ClearProxyRegistry()
-        serverAddress = New Uri(Global.My.MySettings.Default.EnvironmentTest_evvavo_ServerIF)
-    End Sub
-
-    Public Sub Dispose() Implements IDisposable.Dispose
+    Public Overrides Sub Dispose()
         If server IsNot Nothing Then server.Dispose()
-        ClearProxyRegistry()
+        MyBase.Dispose()
     End Sub
 
     ''' <summary>Starts the stand-in under host, at the port of the program's server address.</summary>

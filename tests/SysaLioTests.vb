@@ -4,16 +4,7 @@
 ''' SysaLio: the 環境チェック window, its user-agent file, the proxy registry and the common calls.
 ''' </summary>
 Public Class SysaLioTests
-    Implements IDisposable
-
-    Public Sub New()
-        UseProgramSettings()
-        ClearProxyRegistry()
-    End Sub
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        ClearProxyRegistry()
-    End Sub
+    Inherits ProgramTest
 
     ''' <summary>Runs 実行 on a shown 環境チェック window and returns its result lines and whether the button came back.</summary>
     Friend Shared Function RunCheck() As Tuple(Of String(), Boolean)

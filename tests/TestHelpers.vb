@@ -95,3 +95,20 @@ Friend Module TestHelpers
     End Sub
 
 End Module
+
+''' <summary>
+''' A test class whose tests each start and end with no proxy stored, and with My.Settings as the
+''' program has it.
+''' </summary>
+Public MustInherit Class ProgramTest
+    Implements IDisposable
+
+    Protected Sub New()
+        UseProgramSettings()
+        ClearProxyRegistry()
+    End Sub
+
+    Public Overridable Sub Dispose() Implements IDisposable.Dispose
+        ClearProxyRegistry()
+    End Sub
+End Class
