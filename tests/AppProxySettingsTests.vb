@@ -204,13 +204,13 @@ Public Class AppProxySettingsTests
         Assert.True(Settings().ReadEnabledState())
         Settings().SetEnabledFlag(False)
         Assert.False(Settings().ReadEnabledState())
-        Assert.False(New SysaLio.ProxyRegistry With {.RegistryKey = EvvavoLicenseAdmin.ProductInfo.TempFilePath}.GetExpect100Continue())
+        Assert.False(ProgramRegistry().GetExpect100Continue())
     End Sub
 
     <Fact>
     Public Sub WhatTheHttpsScreenSavesIsWhatTheCheckReadsAndUses()
         SaveOnHttpsScreen({"127.0.0.1", "9", "user", "pass", "", "", "", ""})
-        Dim registry As New SysaLio.ProxyRegistry With {.RegistryKey = EvvavoLicenseAdmin.ProductInfo.TempFilePath}
+        Dim registry = ProgramRegistry()
         Dim info As New SysaLio.ProxyRegistry.ProxyInformation
         registry.GetProxyInfo(info.Use, info.Address, info.Port, info.UserName, info.Password, info.UserAuth, info.Address2)
         Assert.Equal({"True", "127.0.0.1", "9", "user", "pass", "True", Nothing}, {CStr(info.Use), info.Address, info.Port, info.UserName, info.Password, CStr(info.UserAuth), info.Address2})

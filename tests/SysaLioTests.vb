@@ -72,7 +72,7 @@ Public Class SysaLioTests
 
     <Fact>
     Public Sub ProxyRegistryKeepsBothProxiesAndAnEmptySecondAddressRemovesIt()
-        Dim registry As New SysaLio.ProxyRegistry With {.RegistryKey = EvvavoLicenseAdmin.ProductInfo.TempFilePath}
+        Dim registry = ProgramRegistry()
         Dim info As New SysaLio.ProxyRegistry.ProxyInformation
         registry.SetProxyInfo(True, "proxy1", "8080", "u1", "p1", True, "proxy2", "8081", "u2", "p2")
         registry.ChangeUseNum(0)
@@ -90,7 +90,7 @@ Public Class SysaLioTests
 
     <Fact>
     Public Sub ChangeUseNumSwitchesToTheOtherProxy()
-        Dim registry As New SysaLio.ProxyRegistry With {.RegistryKey = EvvavoLicenseAdmin.ProductInfo.TempFilePath}
+        Dim registry = ProgramRegistry()
         Dim useNum As Integer
         registry.ChangeUseNum(1)
         registry.GetProxyInfo(False, "", "", "", "", False, "", "", "", "", useNum)
@@ -102,7 +102,7 @@ Public Class SysaLioTests
 
     <Fact>
     Public Sub Expect100ContinueIsOnWhileUnsetAndKeepsWhatIsSet()
-        Dim registry As New SysaLio.ProxyRegistry With {.RegistryKey = EvvavoLicenseAdmin.ProductInfo.TempFilePath}
+        Dim registry = ProgramRegistry()
         Assert.True(registry.GetExpect100Continue())
         registry.SetExpect100Continue(False)
         Assert.False(registry.GetExpect100Continue())

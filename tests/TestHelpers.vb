@@ -88,10 +88,14 @@ Friend Module TestHelpers
 
     Private ReadOnly ProgramServerAddress As String = CType(Configuration.ConfigurationManager.GetSection("applicationSettings/My.MySettings"), Configuration.ClientSettingsSection).Settings.Get("EnvironmentTest_evvavo_ServerIF").Value.ValueXml.InnerText
 
+    ''' <summary>SysaLio's ProxyRegistry at the key that both programs use, as the check sets it.</summary>
+    Friend Function ProgramRegistry() As SysaLio.ProxyRegistry
+        Return New SysaLio.ProxyRegistry With {.RegistryKey = EvvavoLicenseAdmin.ProductInfo.TempFilePath}
+    End Function
+
     ''' <summary>Saves the first proxy, and a second one when address2 is given, as the programs store them.</summary>
     Friend Sub StoreProxy(ByVal address As String, ByVal port As String, Optional ByVal address2 As String = "", Optional ByVal port2 As String = "")
-        Dim registry As New SysaLio.ProxyRegistry With {.RegistryKey = EvvavoLicenseAdmin.ProductInfo.TempFilePath}
-        registry.SetProxyInfo(True, address, port, "user", "pass", False, address2, port2, "user2", "pass2")
+        ProgramRegistry().SetProxyInfo(True, address, port, "user", "pass", False, address2, port2, "user2", "pass2")
     End Sub
 
 End Module
