@@ -54,7 +54,7 @@ Public Class SysaLioTests
     End Sub
 
     <Fact>
-    Public Sub UserAgentFileGivesItsLastLineAndAMissingFileItsMessage()
+    Public Sub UserAgentFileGivesItsLastLineAndAMissingOrLockedFileAMessage()
         Dim path = IO.Path.GetTempFileName()
         Dim userAgent As String = ""
         OnUiThread(Sub()
@@ -63,6 +63,10 @@ Public Class SysaLioTests
                            Assert.Equal("True", form.ReadUserAgentFile(path, userAgent))
                            Assert.Equal("Agent/2.0", userAgent)
                            Assert.Equal("Agent/2.0", form.GetUserAgentFromFile(path))
+                           Using locked As New IO.FileStream(path, IO.FileMode.Open, IO.FileAccess.ReadWrite, IO.FileShare.None)
+                               Assert.NotEqual("True", form.SaveUserAgentFile(path, "Agent/3.0"))
+                               Assert.NotEqual("True", form.ReadUserAgentFile(path, userAgent))
+                           End Using
                            IO.File.Delete(path)
                            Assert.Equal(path & "のファイルは存在しません。", form.ReadUserAgentFile(path, userAgent))
                            Assert.Equal("", form.GetUserAgentFromFile(path))
@@ -89,7 +93,7 @@ Public Class SysaLioTests
     End Sub
 
     <Fact>
-    Public Sub ChangeUseNumSwitchesToTheOtherProxy()
+    Public Sub ChangeUseNumSwitchesToTheOtherProxyAndSavingWithoutASecondClearsIt()
         Dim registry = ProgramRegistry()
         Dim useNum As Integer
         registry.ChangeUseNum(1)
@@ -98,6 +102,9 @@ Public Class SysaLioTests
         registry.ChangeUseNum(2)
         registry.GetProxyInfo(False, "", "", "", "", False, "", "", "", "", useNum)
         Assert.Equal(1, useNum)
+        registry.SetProxyInfo(True, "proxy1", "8080", "", "", False)
+        registry.GetProxyInfo(False, "", "", "", "", False, "", "", "", "", useNum)
+        Assert.Equal(0, useNum)
     End Sub
 
     <Fact>

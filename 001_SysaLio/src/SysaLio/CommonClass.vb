@@ -250,8 +250,8 @@ Public Class CommonClass
         If Directory.Exists(DirPath) Then
             Dim enc As Encoding = Encoding.GetEncoding(CStr(EvvavoLicenseAdmin.StringTable.DecodeText1494Len18()))
             Dim sw As StreamWriter = Nothing
-            ' Any error while opening or writing is swallowed, so the caller gets no sign that
-            ' nothing was saved.
+            ' Any error while opening or writing is passed on to the caller, after the writer is
+            ' closed.
             Try
                 ' The read-only flag must go first, or opening the writer on such a file would
                 ' fail.
@@ -264,6 +264,7 @@ Public Class CommonClass
                 End If
                 sw.Write(Str)
             Catch ex As Exception
+                Throw
             Finally
                 ' sw stays Nothing if the constructor failed, so only an opened writer is closed.
                 If sw IsNot Nothing Then
@@ -280,12 +281,13 @@ Public Class CommonClass
     ''' <param name="Str">読み込んだテキスト情報を返す</param>
     ''' <remarks></remarks>
     Public Shared Sub ReadTxtFile(ByVal FilePath As String, ByRef Str As String)
-        ' Str is cleared first, so a missing file or a failed read returns an empty string.
+        ' Str is cleared first, so a missing file returns an empty string.
         Str = ""
         If File.Exists(FilePath) Then
             Dim enc As Encoding = Encoding.GetEncoding(CStr(EvvavoLicenseAdmin.StringTable.DecodeText1494Len18()))
             Dim sr As StreamReader = Nothing
-            ' Errors while opening or reading are swallowed and leave Str empty.
+            ' Errors while opening or reading are passed on to the caller, after the reader is
+            ' closed.
             Try
                 ' Even reading clears the read-only flag, so this call changes the file's
                 ' attributes.
@@ -293,6 +295,7 @@ Public Class CommonClass
                 sr = New StreamReader(FilePath, Encoding.GetEncoding(CStr(EvvavoLicenseAdmin.StringTable.DecodeText226Len18())))
                 Str = sr.ReadToEnd()
             Catch ex As Exception
+                Throw
             Finally
                 If sr IsNot Nothing Then
                     sr.Close()

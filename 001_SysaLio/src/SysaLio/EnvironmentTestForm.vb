@@ -34,7 +34,7 @@ Public Class EnvironmentTestForm
                                                My.Application.Info.Version.Major,
                                                My.Application.Info.Version.Minor,
                                                My.Application.Info.Version.Build,
-                                               My.Application.Info.Version.MajorRevision)
+                                               My.Application.Info.Version.Revision)
 
         ' The same sentence is removed from both the title and the label so it is never shown.
         Me.Text = Me.Text.Replace("ネットワークに接続されているメイン設定コンピュータからチェックを行ってください。", "")
@@ -158,9 +158,9 @@ Public Class EnvironmentTestForm
             ' Any failure to write the log is ignored so that logging never interrupts the check.
             Try
                 ''StreamWriterクラスのインスタンス化　既定のエンコーディングで追記
-                Dim swLog As New System.IO.StreamWriter(ProductInfo.ReportFilePath, True, System.Text.Encoding.Default)
-                swLog.Write(str)     ''ファイルに書き込む
-                swLog.Close()           ''ファイルを閉じる
+                Using swLog As New System.IO.StreamWriter(ProductInfo.ReportFilePath, True, System.Text.Encoding.Default)
+                    swLog.Write(str)     ''ファイルに書き込む
+                End Using           ''ファイルを閉じる
             Catch ex As Exception
             End Try
         End If
@@ -177,9 +177,9 @@ Public Class EnvironmentTestForm
         Try
             ' False overwrites any existing file. This UTF-8 encoding writes a byte order mark at
             ' the start.
-            Dim swLog As New System.IO.StreamWriter(SavePath, False, System.Text.Encoding.GetEncoding("UTF-8"))
-            swLog.Write(Str)
-            swLog.Close()
+            Using swLog As New System.IO.StreamWriter(SavePath, False, System.Text.Encoding.GetEncoding("UTF-8"))
+                swLog.Write(Str)
+            End Using
             SaveUserAgentFile = CStr(True)
         Catch ex As Exception
             SaveUserAgentFile = CStr(ex.Message)
@@ -202,14 +202,14 @@ Public Class EnvironmentTestForm
         If System.IO.File.Exists(strFilePaht) = True Then
 
             Try
-                Dim reader As New System.IO.StreamReader(strFilePaht, System.Text.Encoding.GetEncoding("UTF-8"))
+                Using reader As New System.IO.StreamReader(strFilePaht, System.Text.Encoding.GetEncoding("UTF-8"))
 
-                ' Only the last line is kept. An empty file leaves GetUserAgent unchanged.
-                While reader.Peek > -1
-                    Dim line As String = reader.ReadLine
-                    GetUserAgent = line
-                End While
-                reader.Close()
+                    ' Only the last line is kept. An empty file leaves GetUserAgent unchanged.
+                    While reader.Peek > -1
+                        Dim line As String = reader.ReadLine
+                        GetUserAgent = line
+                    End While
+                End Using
                 ReadUserAgentFile = CStr(True)
             Catch ex As Exception
                 ReadUserAgentFile = CStr(ex.Message)

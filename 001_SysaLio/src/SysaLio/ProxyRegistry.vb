@@ -32,16 +32,16 @@ Public Class ProxyRegistry
             objReg.SetValue(ProxyRegistryName.UserName, UserName, Microsoft.Win32.RegistryValueKind.String)
             objReg.SetValue(ProxyRegistryName.Password, Password, Microsoft.Win32.RegistryValueKind.String)
             objReg.SetValue(ProxyRegistryName.UserAuth, CInt(UserAuth), Microsoft.Win32.RegistryValueKind.DWord)
-            ' An empty Address2 also removes UseNum, so the next read returns 0. DeleteValue
-            ' throws for a missing value, and the empty Catch ignores that.
+            ' An empty Address2 also removes UseNum, so the next read returns 0. A missing value is
+            ' passed over, so the other values are still removed.
             If Address2 = "" Then
                 '2つ目のプロキシ情報が文字列０なら、2つ目情報は削除
                 Try
-                    objReg.DeleteValue(ProxyRegistryName.Address2)
-                    objReg.DeleteValue(ProxyRegistryName.Port2)
-                    objReg.DeleteValue(ProxyRegistryName.UserName2)
-                    objReg.DeleteValue(ProxyRegistryName.Password2)
-                    objReg.DeleteValue(ProxyRegistryName.UseNum)
+                    objReg.DeleteValue(ProxyRegistryName.Address2, False)
+                    objReg.DeleteValue(ProxyRegistryName.Port2, False)
+                    objReg.DeleteValue(ProxyRegistryName.UserName2, False)
+                    objReg.DeleteValue(ProxyRegistryName.Password2, False)
+                    objReg.DeleteValue(ProxyRegistryName.UseNum, False)
                 Catch ex As Exception
                 End Try
             Else
@@ -96,6 +96,7 @@ Public Class ProxyRegistry
         buf = regKey.GetSubKeyNames()
         For Each tmp In buf
         Next tmp
+        regKey.Close()
 
     End Sub
 
@@ -147,6 +148,7 @@ Public Class ProxyRegistry
             ' The DWord written by SetExpect100Continue is -1 or 0 and converts to True or False.
             res = regKey.GetValue(Expect100Continue)
         End If
+        regKey.Close()
 
         Return res
     End Function
