@@ -141,7 +141,7 @@ Public Class AppProxySettingsTests
     Public Sub ScreensAskBeforeClosingOnUnsavedChangesAndNoKeepsThemOpen()
         Dim seen As List(Of String) = Nothing
         OnUiThread(Sub()
-                       seen = AnswerDialogs(DialogResult.No, DialogResult.Yes, DialogResult.No, DialogResult.Yes)
+                       seen = AnswerDialogs(DialogResult.No, DialogResult.Yes, DialogResult.No, DialogResult.Yes, DialogResult.No, DialogResult.Yes)
                        Dim https As New App.ProxySettings.ProxySettingsForm2
                        https.Show()
                        https.TxtAddress.Text = "changed"
@@ -156,9 +156,16 @@ Public Class AppProxySettingsTests
                        Assert.False(proxy.IsDisposed)
                        proxy.BtnEnd.PerformClick()
                        Assert.True(proxy.IsDisposed)
+                       Settings().SaveSettings(True, "proxy1", "8080", "", "", False)
+                       proxy = New App.ProxySettings.ProxySettingsForm
+                       proxy.Show()
+                       proxy.ChkUserAuth.Checked = True
+                       proxy.BtnEnd.PerformClick()
+                       Assert.False(proxy.IsDisposed)
+                       proxy.BtnEnd.PerformClick()
                    End Sub)
         Assert.Equal({"変更が保存されていません。閉じてもよろしいですか？"}, seen.Distinct())
-        Assert.Equal(4, seen.Count)
+        Assert.Equal(6, seen.Count)
     End Sub
 
     <Fact>
@@ -192,11 +199,13 @@ Public Class AppProxySettingsTests
     End Sub
 
     <Fact>
-    Public Sub SetLevelValueSwitchesToTheOtherProxy()
+    Public Sub SetLevelValueSwitchesToTheOtherProxyAndSavingWithoutASecondClearsIt()
         Settings().SetLevelValue(1)
         Assert.Equal(2, Stored().Level)
         Settings().SetLevelValue(2)
         Assert.Equal(1, Stored().Level)
+        Settings().SaveSettings(True, "proxy1", "8080", "", "", False)
+        Assert.Equal(0, Stored().Level)
     End Sub
 
     <Fact>

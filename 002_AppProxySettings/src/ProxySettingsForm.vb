@@ -16,7 +16,8 @@ Public Class ProxySettingsForm
         FormDefValue.Name <> TxtAddress.Text Or _
         FormDefValue.Source <> TxtPort.Text Or _
         FormDefValue.Version <> TxtUserName.Text Or _
-        FormDefValue.Url <> TxtPassword.Text Then
+        FormDefValue.Url <> TxtPassword.Text Or _
+        FormDefValue.IsActive <> ChkUserAuth.Checked Then
             ' Answering No keeps the dialog open; Yes closes it without saving.
             If MessageBox.Show(MyData.msg154, Me.Text, MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.No Then
                 e.Cancel = True
@@ -70,6 +71,7 @@ Public Class ProxySettingsForm
             FormDefValue.Source = TxtPort.Text
             FormDefValue.Version = TxtUserName.Text
             FormDefValue.Url = TxtPassword.Text
+            FormDefValue.IsActive = ChkUserAuth.Checked
         End If
     End Sub
 

@@ -44,11 +44,11 @@ Public Class RegistrySettings
 
             If emergencyProxyAddress = String.Empty Then
                 Try
-                    registKey.DeleteValue(UiStrings.KEYNAME_EMERGENCYPROXYADDRESS)
-                    registKey.DeleteValue(UiStrings.KEYNAME_EMERGENCYPROXYUSERNAME)
-                    registKey.DeleteValue(UiStrings.KEYNAME_EMERGENCYPROXYPASSWORD)
-                    registKey.DeleteValue(UiStrings.KEYNAME_EMERGENCYAUTHENTICATIONTYPE)
-                    registKey.DeleteValue(UiStrings.KEYNAME_LOGLEVEL)
+                    registKey.DeleteValue(UiStrings.KEYNAME_EMERGENCYPROXYADDRESS, False)
+                    registKey.DeleteValue(UiStrings.KEYNAME_EMERGENCYPROXYUSERNAME, False)
+                    registKey.DeleteValue(UiStrings.KEYNAME_EMERGENCYPROXYPASSWORD, False)
+                    registKey.DeleteValue(UiStrings.KEYNAME_EMERGENCYAUTHENTICATIONTYPE, False)
+                    registKey.DeleteValue(UiStrings.KEYNAME_LOGLEVEL, False)
                 Catch ex As Exception
 
                 End Try
@@ -106,6 +106,7 @@ Public Class RegistrySettings
 
         For Each sub_key As String In sub_keys
         Next
+        subKey.Close()
 
     End Sub
     Public Sub SetLevelValue(ByVal logLevel As Integer)
@@ -144,6 +145,7 @@ Public Class RegistrySettings
         Else
             result = subKey.GetValue(UiStrings.KEYNAME_EXPECT100CONTINUE)
         End If
+        subKey.Close()
 
         Return result
     End Function
