@@ -17,9 +17,7 @@ Public Class CommonClass
     Public Shared Function SetFormIcon() As System.Drawing.Icon
         ' A new reference is taken from the resources on every call, so each form gets its own
         ' icon object.
-        Dim ico As System.Drawing.Icon = Nothing
-        ico = My.Resources.IconSC
-        Return ico
+        Return My.Resources.IconSC
     End Function
 
     ''' <summary>
@@ -192,7 +190,7 @@ Public Class CommonClass
         End If
         ' The count depends on the encoding named in the string table, so one character may count
         ' as more than one byte.
-        Return Encoding.GetEncoding(CStr(EvvavoLicenseAdmin.StringTable.DecodeText1494Len18())).GetByteCount(sValue)
+        Return Encoding.GetEncoding(EvvavoLicenseAdmin.StringTable.DecodeText1494Len18()).GetByteCount(sValue)
     End Function
 
 
@@ -207,22 +205,22 @@ Public Class CommonClass
     Public Shared Function CheckBanStr(ByVal sValue As String, ByVal Ctrl As String, ByRef ErrMsg As String) As Boolean
         Dim BanStr As String()
         Dim i As Integer
-        BanStr = New String() {CStr(EvvavoLicenseAdmin.StringTable.DecodeText86Len2()), _
-                               CStr(EvvavoLicenseAdmin.StringTable.DecodeText390Len2()), _
-                               CStr(EvvavoLicenseAdmin.StringTable.DecodeText388Len2()), _
-                               CStr(EvvavoLicenseAdmin.StringTable.DecodeText1080Len2()), _
-                               CStr(EvvavoLicenseAdmin.StringTable.DecodeText354Len2()), _
-                               CStr(EvvavoLicenseAdmin.StringTable.DecodeText1000Len2()), _
-                               CStr(EvvavoLicenseAdmin.StringTable.DecodeText966Len2()), _
-                               CStr(EvvavoLicenseAdmin.StringTable.DecodeText958Len2()), _
-                               CStr(EvvavoLicenseAdmin.StringTable.DecodeText952Len2())}
+        BanStr = New String() {EvvavoLicenseAdmin.StringTable.DecodeText86Len2(), _
+                               EvvavoLicenseAdmin.StringTable.DecodeText390Len2(), _
+                               EvvavoLicenseAdmin.StringTable.DecodeText388Len2(), _
+                               EvvavoLicenseAdmin.StringTable.DecodeText1080Len2(), _
+                               EvvavoLicenseAdmin.StringTable.DecodeText354Len2(), _
+                               EvvavoLicenseAdmin.StringTable.DecodeText1000Len2(), _
+                               EvvavoLicenseAdmin.StringTable.DecodeText966Len2(), _
+                               EvvavoLicenseAdmin.StringTable.DecodeText958Len2(), _
+                               EvvavoLicenseAdmin.StringTable.DecodeText952Len2()}
 
         ' sValue must not be Nothing, since Contains is called on it directly.
         For i = 0 To BanStr.Length - 1
             If sValue.Contains(BanStr(i)) Then
                 ' The message lists every forbidden string, not only the one found, and the check
                 ' stops at the first match.
-                ErrMsg = Ctrl & CStr(EvvavoLicenseAdmin.StringTable.DecodeText856Len36()) & Join(BanStr, CStr(EvvavoLicenseAdmin.StringTable.DecodeText12Len2()))
+                ErrMsg = Ctrl & EvvavoLicenseAdmin.StringTable.DecodeText856Len36() & Join(BanStr, EvvavoLicenseAdmin.StringTable.DecodeText12Len2())
                 Return False
             End If
         Next
@@ -248,7 +246,7 @@ Public Class CommonClass
         End If
 
         If Directory.Exists(DirPath) Then
-            Dim enc As Encoding = Encoding.GetEncoding(CStr(EvvavoLicenseAdmin.StringTable.DecodeText1494Len18()))
+            Dim enc As Encoding = Encoding.GetEncoding(EvvavoLicenseAdmin.StringTable.DecodeText1494Len18())
             Dim sw As StreamWriter = Nothing
             ' Any error while opening or writing is passed on to the caller, after the writer is
             ' closed.
@@ -260,7 +258,7 @@ Public Class CommonClass
                 If AddFlg Then
                     ' Only appended writes get the string-table suffix; overwrites store the text
                     ' exactly as given.
-                    Str = Str & CStr(EvvavoLicenseAdmin.StringTable.DecodeText56Len4())
+                    Str = Str & EvvavoLicenseAdmin.StringTable.DecodeText56Len4()
                 End If
                 sw.Write(Str)
             Catch ex As Exception
@@ -284,7 +282,7 @@ Public Class CommonClass
         ' Str is cleared first, so a missing file returns an empty string.
         Str = ""
         If File.Exists(FilePath) Then
-            Dim enc As Encoding = Encoding.GetEncoding(CStr(EvvavoLicenseAdmin.StringTable.DecodeText1494Len18()))
+            Dim enc As Encoding = Encoding.GetEncoding(EvvavoLicenseAdmin.StringTable.DecodeText1494Len18())
             Dim sr As StreamReader = Nothing
             ' Errors while opening or reading are passed on to the caller, after the reader is
             ' closed.
@@ -292,7 +290,7 @@ Public Class CommonClass
                 ' Even reading clears the read-only flag, so this call changes the file's
                 ' attributes.
                 ReleaseFileReadOnly(FilePath)
-                sr = New StreamReader(FilePath, Encoding.GetEncoding(CStr(EvvavoLicenseAdmin.StringTable.DecodeText226Len18())))
+                sr = New StreamReader(FilePath, Encoding.GetEncoding(EvvavoLicenseAdmin.StringTable.DecodeText226Len18()))
                 Str = sr.ReadToEnd()
             Catch ex As Exception
                 Throw

@@ -129,10 +129,10 @@ Public Class EnvironmentTestForm
                 ' leaves WebProxyObj as Nothing, so Nothing is returned even when Use is True.
                 If proxyAppInfo.UseNum = 0 Or proxyAppInfo.UseNum = 1 Then
                     WebProxyObj = New System.Net.WebProxy(proxyAppInfo.Address, CInt(proxyAppInfo.Port))
-                    WebProxyObj.Credentials = (New System.Net.NetworkCredential(proxyAppInfo.UserName, proxyAppInfo.Password))
+                    WebProxyObj.Credentials = New System.Net.NetworkCredential(proxyAppInfo.UserName, proxyAppInfo.Password)
                 ElseIf proxyAppInfo.UseNum = 2 Then
                     WebProxyObj = New System.Net.WebProxy(proxyAppInfo.Address2, CInt(proxyAppInfo.Port2))
-                    WebProxyObj.Credentials = (New System.Net.NetworkCredential(proxyAppInfo.UserName2, proxyAppInfo.Password2))
+                    WebProxyObj.Credentials = New System.Net.NetworkCredential(proxyAppInfo.UserName2, proxyAppInfo.Password2)
                 End If
 
             Else
@@ -140,7 +140,7 @@ Public Class EnvironmentTestForm
                     WebProxyObj = New System.Net.WebProxy(proxyAppInfo.Address, CInt(proxyAppInfo.Port))
                 ElseIf proxyAppInfo.UseNum = 2 Then
                     WebProxyObj = New System.Net.WebProxy(proxyAppInfo.Address2, CInt(proxyAppInfo.Port2))
-                    WebProxyObj.Credentials = (New System.Net.NetworkCredential(proxyAppInfo.UserName2, proxyAppInfo.Password2))
+                    WebProxyObj.Credentials = New System.Net.NetworkCredential(proxyAppInfo.UserName2, proxyAppInfo.Password2)
                 End If
             End If
             Return WebProxyObj
@@ -182,7 +182,7 @@ Public Class EnvironmentTestForm
             End Using
             SaveUserAgentFile = CStr(True)
         Catch ex As Exception
-            SaveUserAgentFile = CStr(ex.Message)
+            SaveUserAgentFile = ex.Message
         End Try
     End Function
 
@@ -195,14 +195,10 @@ Public Class EnvironmentTestForm
     ''' <remarks></remarks>
     Public Function ReadUserAgentFile(ByVal FilePath As String, ByRef GetUserAgent As String) As String
 
-        Dim strFilePaht As String
-
-        strFilePaht = FilePath
-
-        If System.IO.File.Exists(strFilePaht) = True Then
+        If System.IO.File.Exists(FilePath) = True Then
 
             Try
-                Using reader As New System.IO.StreamReader(strFilePaht, System.Text.Encoding.GetEncoding("UTF-8"))
+                Using reader As New System.IO.StreamReader(FilePath, System.Text.Encoding.GetEncoding("UTF-8"))
 
                     ' Only the last line is kept. An empty file leaves GetUserAgent unchanged.
                     While reader.Peek > -1
@@ -212,10 +208,10 @@ Public Class EnvironmentTestForm
                 End Using
                 ReadUserAgentFile = CStr(True)
             Catch ex As Exception
-                ReadUserAgentFile = CStr(ex.Message)
+                ReadUserAgentFile = ex.Message
             End Try
 
-        Else : ReadUserAgentFile = CStr(strFilePaht & "のファイルは存在しません。")
+        Else : ReadUserAgentFile = FilePath & "のファイルは存在しません。"
         End If
 
     End Function

@@ -62,8 +62,6 @@ Public Class ProxyRegistry
     Sub GetProxyInfo(ByRef Use As Boolean, ByRef Address As String, ByRef Port As String, ByRef UserName As String, ByRef Password As String, ByRef UserAuth As Boolean, Optional ByRef Address2 As String = "", Optional ByRef Port2 As String = "", Optional ByRef UserName2 As String = "", Optional ByRef Password2 As String = "", Optional ByRef UseNum As Integer = 0)
 
         ' 設定内容を取得する
-        Dim buf As String()
-        Dim tmp As String
         Dim objReg As Microsoft.Win32.RegistryKey
         Dim regKey As Microsoft.Win32.RegistryKey
 
@@ -92,10 +90,6 @@ Public Class ProxyRegistry
         ' UseNum is 0 when unset; ChangeUseNum treats 0 the same as 1.
         UseNum = regKey.GetValue(ProxyRegistryName.UseNum)
 
-        ' グループ名を取得する
-        buf = regKey.GetSubKeyNames()
-        For Each tmp In buf
-        Next tmp
         regKey.Close()
 
     End Sub
