@@ -11,7 +11,7 @@ Public Class AppProxySettingsTests
     ''' <summary>What is stored, read as the screens read it.</summary>
     Private Shared Function Stored() As App.ProxySettings.RegistrySettings.SettingsData
         Dim d As New App.ProxySettings.RegistrySettings.SettingsData
-        Settings().LoadSettings(d.IsEnabled, d.Name, d.Source, d.Version, d.Url, d.IsActive, d.Filter, d.Label, d.Detail, d.Note, d.Level)
+        Settings().LoadSettings(d.IsEnabled, d.Address, d.Port, d.UserName, d.Password, d.UserAuth, d.Address2, d.Port2, d.UserName2, d.Password2, d.UseNum)
         Return d
     End Function
 
@@ -89,15 +89,15 @@ Public Class AppProxySettingsTests
         Assert.Equal({"設定を保存しました。"}, SaveOnHttpsScreen({" proxy1 ", "8080 ", " user", "pass ", " ", "", "", ""}))
         Dim d = Stored()
         Assert.True(d.IsEnabled)
-        Assert.Equal({"proxy1", "8080", "user", "pass"}, {d.Name, d.Source, d.Version, d.Url})
-        Assert.Null(d.Filter)
+        Assert.Equal({"proxy1", "8080", "user", "pass"}, {d.Address, d.Port, d.UserName, d.Password})
+        Assert.Null(d.Address2)
     End Sub
 
     <Fact>
     Public Sub HttpsScreenSavesBothCompleteGroups()
         SaveOnHttpsScreen({"proxy1", "8080", "user", "pass", "proxy2", "8443", "user2", "pass2"})
         Dim d = Stored()
-        Assert.Equal({"proxy1", "8080", "user", "pass", "proxy2", "8443", "user2", "pass2"}, {d.Name, d.Source, d.Version, d.Url, d.Filter, d.Label, d.Detail, d.Note})
+        Assert.Equal({"proxy1", "8080", "user", "pass", "proxy2", "8443", "user2", "pass2"}, {d.Address, d.Port, d.UserName, d.Password, d.Address2, d.Port2, d.UserName2, d.Password2})
     End Sub
 
     <Fact>
@@ -105,7 +105,7 @@ Public Class AppProxySettingsTests
         Dim seen = SaveOnHttpsScreen({"proxy1", "", "user", "pass", "", "", "", ""},
                                      {"proxy1", "8080", "user", "pass", "proxy2", "8443", "", "pass2"})
         Assert.Equal({"HTTPのポートを入力してください。", "HTTPSのユーザー名を入力してください。"}, seen)
-        Assert.Null(Stored().Name)
+        Assert.Null(Stored().Address)
     End Sub
 
     <Fact>
@@ -124,17 +124,17 @@ Public Class AppProxySettingsTests
                            form.TxtPort.Text = "8080"
                            form.ChkUserAuth.Checked = True
                            form.BtnSave.PerformClick()
-                           Assert.Equal("1", Stored().Source)
+                           Assert.Equal("1", Stored().Port)
                            form.TxtUserName.Text = " user "
                            form.BtnSave.PerformClick()
                        End Using
                    End Sub)
         Assert.Equal({"アドレスを入力してください。", "ＰＯＲＴを入力してください。", "ユーザ名を入力してください。", "設定を保存しました。"}, seen)
         Dim d = Stored()
-        Assert.Equal({"proxy1", "8080", "user", ""}, {d.Name, d.Source, d.Version, d.Url})
-        Assert.True(d.IsActive)
-        Assert.Null(d.Filter)
-        Assert.Null(d.Label)
+        Assert.Equal({"proxy1", "8080", "user", ""}, {d.Address, d.Port, d.UserName, d.Password})
+        Assert.True(d.UserAuth)
+        Assert.Null(d.Address2)
+        Assert.Null(d.Port2)
     End Sub
 
     <Fact>
@@ -186,33 +186,33 @@ Public Class AppProxySettingsTests
     <Fact>
     Public Sub RegistrySettingsKeepsBothProxiesAndAnEmptySecondAddressRemovesIt()
         Settings().SaveSettings(True, "proxy1", "8080", "u1", "p1", True, "proxy2", "8443", "u2", "p2")
-        Settings().SetLevelValue(0)
+        Settings().ChangeUseNum(0)
         Dim d = Stored()
         Assert.Equal({"True", "proxy1", "8080", "u1", "p1", "True", "proxy2", "8443", "u2", "p2", "2"},
-                     {CStr(d.IsEnabled), d.Name, d.Source, d.Version, d.Url, CStr(d.IsActive), d.Filter, d.Label, d.Detail, d.Note, CStr(d.Level)})
+                     {CStr(d.IsEnabled), d.Address, d.Port, d.UserName, d.Password, CStr(d.UserAuth), d.Address2, d.Port2, d.UserName2, d.Password2, CStr(d.UseNum)})
         Settings().SaveSettings(False, "proxy1", "8080", "", "", False)
         d = Stored()
         Assert.False(d.IsEnabled)
-        Assert.Null(d.Filter)
-        Assert.Null(d.Note)
-        Assert.Equal(0, d.Level)
+        Assert.Null(d.Address2)
+        Assert.Null(d.Password2)
+        Assert.Equal(0, d.UseNum)
     End Sub
 
     <Fact>
-    Public Sub SetLevelValueSwitchesToTheOtherProxyAndSavingWithoutASecondClearsIt()
-        Settings().SetLevelValue(1)
-        Assert.Equal(2, Stored().Level)
-        Settings().SetLevelValue(2)
-        Assert.Equal(1, Stored().Level)
+    Public Sub ChangeUseNumSwitchesToTheOtherProxyAndSavingWithoutASecondClearsIt()
+        Settings().ChangeUseNum(1)
+        Assert.Equal(2, Stored().UseNum)
+        Settings().ChangeUseNum(2)
+        Assert.Equal(1, Stored().UseNum)
         Settings().SaveSettings(True, "proxy1", "8080", "", "", False)
-        Assert.Equal(0, Stored().Level)
+        Assert.Equal(0, Stored().UseNum)
     End Sub
 
     <Fact>
-    Public Sub EnabledStateIsOnWhileUnsetAndKeepsWhatIsSet()
-        Assert.True(Settings().ReadEnabledState())
-        Settings().SetEnabledFlag(False)
-        Assert.False(Settings().ReadEnabledState())
+    Public Sub Expect100ContinueIsOnWhileUnsetAndKeepsWhatIsSet()
+        Assert.True(Settings().GetExpect100Continue())
+        Settings().SetExpect100Continue(False)
+        Assert.False(Settings().GetExpect100Continue())
         Assert.False(ProgramRegistry().GetExpect100Continue())
     End Sub
 

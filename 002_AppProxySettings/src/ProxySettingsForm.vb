@@ -13,11 +13,11 @@ Public Class ProxySettingsForm
         ' VB reads the first test as (IsEnabled = Checked) = False, so it is true whenever the
         ' checkbox differs from the loaded value.
         If FormDefValue.IsEnabled = ChkProxyUse.Checked = False Or _
-        FormDefValue.Name <> TxtAddress.Text Or _
-        FormDefValue.Source <> TxtPort.Text Or _
-        FormDefValue.Version <> TxtUserName.Text Or _
-        FormDefValue.Url <> TxtPassword.Text Or _
-        FormDefValue.IsActive <> ChkUserAuth.Checked Then
+        FormDefValue.Address <> TxtAddress.Text Or _
+        FormDefValue.Port <> TxtPort.Text Or _
+        FormDefValue.UserName <> TxtUserName.Text Or _
+        FormDefValue.Password <> TxtPassword.Text Or _
+        FormDefValue.UserAuth <> ChkUserAuth.Checked Then
             ' Answering No keeps the dialog open; Yes closes it without saving.
             If MessageBox.Show(MyData.msg154, Me.Text, MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.No Then
                 e.Cancel = True
@@ -27,18 +27,18 @@ Public Class ProxySettingsForm
 
     Private Sub SetData()
         ProxyControl.RegistryPath = ProductInfo.ArchiveFilePath
-        Call ProxyControl.LoadSettings(FormDefValue.IsEnabled, FormDefValue.Name, FormDefValue.Source, FormDefValue.Version, FormDefValue.Url, FormDefValue.IsActive, "", "", "", "", 0)
+        Call ProxyControl.LoadSettings(FormDefValue.IsEnabled, FormDefValue.Address, FormDefValue.Port, FormDefValue.UserName, FormDefValue.Password, FormDefValue.UserAuth, "", "", "", "", 0)
         ChkProxyUse.Checked = FormDefValue.IsEnabled
-        TxtAddress.Text = FormDefValue.Name
-        TxtPort.Text = FormDefValue.Source
-        TxtUserName.Text = FormDefValue.Version
-        TxtPassword.Text = FormDefValue.Url
+        TxtAddress.Text = FormDefValue.Address
+        TxtPort.Text = FormDefValue.Port
+        TxtUserName.Text = FormDefValue.UserName
+        TxtPassword.Text = FormDefValue.Password
 
         Call setProxyServerUseControl(ChkProxyUse.Checked)
         ' Setting this fires ChkUserAuth_CheckedChanged, which enables the user name and password
         ' boxes from this checkbox alone. The block below must run after it to disable them again
         ' when the proxy is off.
-        ChkUserAuth.Checked = FormDefValue.IsActive
+        ChkUserAuth.Checked = FormDefValue.UserAuth
         If ChkProxyUse.Checked = True Then
             ChkUserAuth.Enabled = True
             If ChkUserAuth.Checked = True Then
@@ -67,11 +67,11 @@ Public Class ProxySettingsForm
             ' Refresh the baseline so closing right after a save does not ask about unsaved
             ' changes.
             FormDefValue.IsEnabled = ChkProxyUse.Checked
-            FormDefValue.Name = TxtAddress.Text
-            FormDefValue.Source = TxtPort.Text
-            FormDefValue.Version = TxtUserName.Text
-            FormDefValue.Url = TxtPassword.Text
-            FormDefValue.IsActive = ChkUserAuth.Checked
+            FormDefValue.Address = TxtAddress.Text
+            FormDefValue.Port = TxtPort.Text
+            FormDefValue.UserName = TxtUserName.Text
+            FormDefValue.Password = TxtPassword.Text
+            FormDefValue.UserAuth = ChkUserAuth.Checked
         End If
     End Sub
 

@@ -22,14 +22,14 @@ Public Class ProxySettingsForm2
         ' Any difference between the last loaded or saved values and the controls counts as
         ' unsaved, including text not trimmed yet.
         If Setting_EVVAVOProxy.IsEnabled <> ChkProxyUse.Checked Or _
-           Setting_EVVAVOProxy.Name <> TxtAddress.Text Or _
-           Setting_EVVAVOProxy.Source <> TxtPort.Text Or _
-           Setting_EVVAVOProxy.Version <> TxtUserName.Text Or _
-           Setting_EVVAVOProxy.Url <> TxtPassword.Text Or _
-           Setting_EVVAVOProxy.Filter <> TxtAddress2.Text Or _
-           Setting_EVVAVOProxy.Label <> TxtPort2.Text Or _
-           Setting_EVVAVOProxy.Detail <> TxtUserName2.Text Or _
-           Setting_EVVAVOProxy.Note <> TxtPassword2.Text Then
+           Setting_EVVAVOProxy.Address <> TxtAddress.Text Or _
+           Setting_EVVAVOProxy.Port <> TxtPort.Text Or _
+           Setting_EVVAVOProxy.UserName <> TxtUserName.Text Or _
+           Setting_EVVAVOProxy.Password <> TxtPassword.Text Or _
+           Setting_EVVAVOProxy.Address2 <> TxtAddress2.Text Or _
+           Setting_EVVAVOProxy.Port2 <> TxtPort2.Text Or _
+           Setting_EVVAVOProxy.UserName2 <> TxtUserName2.Text Or _
+           Setting_EVVAVOProxy.Password2 <> TxtPassword2.Text Then
             ' Answering No cancels the close and keeps the edits on screen.
             If MessageBox.Show(My.Resources.Message19, Me.Text, MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.No Then
                 e.Cancel = True
@@ -49,14 +49,14 @@ Public Class ProxySettingsForm2
         ' The snapshot is refreshed only after a successful save, so closing right after saving
         ' asks nothing.
         Setting_EVVAVOProxy.IsEnabled = ChkProxyUse.Checked
-        Setting_EVVAVOProxy.Name = TxtAddress.Text
-        Setting_EVVAVOProxy.Source = TxtPort.Text
-        Setting_EVVAVOProxy.Version = TxtUserName.Text
-        Setting_EVVAVOProxy.Url = TxtPassword.Text
-        Setting_EVVAVOProxy.Filter = TxtAddress2.Text
-        Setting_EVVAVOProxy.Label = TxtPort2.Text
-        Setting_EVVAVOProxy.Detail = TxtUserName2.Text
-        Setting_EVVAVOProxy.Note = TxtPassword2.Text
+        Setting_EVVAVOProxy.Address = TxtAddress.Text
+        Setting_EVVAVOProxy.Port = TxtPort.Text
+        Setting_EVVAVOProxy.UserName = TxtUserName.Text
+        Setting_EVVAVOProxy.Password = TxtPassword.Text
+        Setting_EVVAVOProxy.Address2 = TxtAddress2.Text
+        Setting_EVVAVOProxy.Port2 = TxtPort2.Text
+        Setting_EVVAVOProxy.UserName2 = TxtUserName2.Text
+        Setting_EVVAVOProxy.Password2 = TxtPassword2.Text
     End Sub
 
     Private Sub ChkProxyUse_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ChkProxyUse.CheckedChanged
@@ -82,18 +82,18 @@ Public Class ProxySettingsForm2
         P143.RegistryPath = ProductInfo.ArchiveFilePath
 
         'プロキシサーバー情報の読み込み
-        P143.LoadSettings(Setting_EVVAVOProxy.IsEnabled, Setting_EVVAVOProxy.Name, Setting_EVVAVOProxy.Source, Setting_EVVAVOProxy.Version, Setting_EVVAVOProxy.Url, Setting_EVVAVOProxy.IsActive, Setting_EVVAVOProxy.Filter, Setting_EVVAVOProxy.Label, Setting_EVVAVOProxy.Detail, Setting_EVVAVOProxy.Note, Setting_EVVAVOProxy.Level)
+        P143.LoadSettings(Setting_EVVAVOProxy.IsEnabled, Setting_EVVAVOProxy.Address, Setting_EVVAVOProxy.Port, Setting_EVVAVOProxy.UserName, Setting_EVVAVOProxy.Password, Setting_EVVAVOProxy.UserAuth, Setting_EVVAVOProxy.Address2, Setting_EVVAVOProxy.Port2, Setting_EVVAVOProxy.UserName2, Setting_EVVAVOProxy.Password2, Setting_EVVAVOProxy.UseNum)
         ' Setting Checked raises CheckedChanged only when the value changes, so PrevConfigFunc is
         ' also called explicitly below to cover an unchanged state.
         ChkProxyUse.Checked = Setting_EVVAVOProxy.IsEnabled
-        TxtAddress.Text = Setting_EVVAVOProxy.Name
-        TxtPort.Text = Setting_EVVAVOProxy.Source
-        TxtUserName.Text = Setting_EVVAVOProxy.Version
-        TxtPassword.Text = Setting_EVVAVOProxy.Url
-        TxtAddress2.Text = Setting_EVVAVOProxy.Filter
-        TxtPort2.Text = Setting_EVVAVOProxy.Label
-        TxtUserName2.Text = Setting_EVVAVOProxy.Detail
-        TxtPassword2.Text = Setting_EVVAVOProxy.Note
+        TxtAddress.Text = Setting_EVVAVOProxy.Address
+        TxtPort.Text = Setting_EVVAVOProxy.Port
+        TxtUserName.Text = Setting_EVVAVOProxy.UserName
+        TxtPassword.Text = Setting_EVVAVOProxy.Password
+        TxtAddress2.Text = Setting_EVVAVOProxy.Address2
+        TxtPort2.Text = Setting_EVVAVOProxy.Port2
+        TxtUserName2.Text = Setting_EVVAVOProxy.UserName2
+        TxtPassword2.Text = Setting_EVVAVOProxy.Password2
 
         '有効・無効の制御
         PrevConfigFunc(ChkProxyUse.Checked)

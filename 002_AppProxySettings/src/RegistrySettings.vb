@@ -21,43 +21,43 @@ Public Class RegistrySettings
     Private Const SUBKEY_EXPECT100CONTINUE As String = "Expect100Continue"
 
     '概要：レジストリ情報を保存する
-    '引数：isEncrypt 暗号化の有無
+    '引数：useProxy プロキシ使用の有無
     '引数：proxyAddress プロキシアドレス
+    '引数：proxyPort プロキシポート
     '引数：proxyUserName プロキシユーザー名
     '引数：proxyPassword プロキシパスワード
-    '引数：authenticationType プロキシ認証タイプ
-    '引数：proxyLoginErrorState プロキシログイン失敗時の通信終了の有無
-    Public Sub SaveSettings(ByVal isEncrypt As Boolean, ByVal proxyAddress As String, _
-                             ByVal proxyUserName As String, ByVal proxyPassword As String, ByVal authenticationType As String, ByVal proxyLoginErrorState As Boolean, _
-                             Optional ByVal emergencyProxyAddress As String = "", Optional ByVal emergencyProxyUserName As String = "", _
-                             Optional ByVal emergencyProxyPassword As String = "", Optional ByVal emergencyAuthenticationType As String = "")
+    '引数：userAuth プロキシ認証の有無
+    Public Sub SaveSettings(ByVal useProxy As Boolean, ByVal proxyAddress As String, _
+                             ByVal proxyPort As String, ByVal proxyUserName As String, ByVal proxyPassword As String, ByVal userAuth As Boolean, _
+                             Optional ByVal proxyAddress2 As String = "", Optional ByVal proxyPort2 As String = "", _
+                             Optional ByVal proxyUserName2 As String = "", Optional ByVal proxyPassword2 As String = "")
 
         Dim registKey As RegistryKey = Registry.CurrentUser.CreateSubKey(Me.RegistryPath)
 
         Try
-            registKey.SetValue(UiStrings.KEYNAME_ENCRYPT, CInt(isEncrypt), RegistryValueKind.DWord)
+            registKey.SetValue(UiStrings.KEYNAME_PROXYUSE, CInt(useProxy), RegistryValueKind.DWord)
             registKey.SetValue(UiStrings.KEYNAME_PROXYADDRESS, proxyAddress, RegistryValueKind.String)
+            registKey.SetValue(UiStrings.KEYNAME_PROXYPORT, proxyPort, RegistryValueKind.String)
             registKey.SetValue(UiStrings.KEYNAME_PROXYUSERNAME, proxyUserName, RegistryValueKind.String)
             registKey.SetValue(UiStrings.KEYNAME_PROXYPASSWORD, proxyPassword, RegistryValueKind.String)
-            registKey.SetValue(UiStrings.KEYNAME_AUTHENTICATIONTYPE, authenticationType, RegistryValueKind.String)
-            registKey.SetValue(UiStrings.KEYNAME_PROXYLOGINERRORSTATE, CInt(proxyLoginErrorState), RegistryValueKind.DWord)
+            registKey.SetValue(UiStrings.KEYNAME_USERAUTH, CInt(userAuth), RegistryValueKind.DWord)
 
-            If emergencyProxyAddress = String.Empty Then
+            If proxyAddress2 = String.Empty Then
                 Try
-                    registKey.DeleteValue(UiStrings.KEYNAME_EMERGENCYPROXYADDRESS, False)
-                    registKey.DeleteValue(UiStrings.KEYNAME_EMERGENCYPROXYUSERNAME, False)
-                    registKey.DeleteValue(UiStrings.KEYNAME_EMERGENCYPROXYPASSWORD, False)
-                    registKey.DeleteValue(UiStrings.KEYNAME_EMERGENCYAUTHENTICATIONTYPE, False)
-                    registKey.DeleteValue(UiStrings.KEYNAME_LOGLEVEL, False)
+                    registKey.DeleteValue(UiStrings.KEYNAME_PROXYADDRESS2, False)
+                    registKey.DeleteValue(UiStrings.KEYNAME_PROXYPORT2, False)
+                    registKey.DeleteValue(UiStrings.KEYNAME_PROXYUSERNAME2, False)
+                    registKey.DeleteValue(UiStrings.KEYNAME_PROXYPASSWORD2, False)
+                    registKey.DeleteValue(UiStrings.KEYNAME_USENUM, False)
                 Catch ex As Exception
 
                 End Try
 
             Else
-                registKey.SetValue(UiStrings.KEYNAME_EMERGENCYPROXYADDRESS, emergencyProxyAddress, RegistryValueKind.String)
-                registKey.SetValue(UiStrings.KEYNAME_EMERGENCYPROXYUSERNAME, emergencyProxyUserName, RegistryValueKind.String)
-                registKey.SetValue(UiStrings.KEYNAME_EMERGENCYPROXYPASSWORD, emergencyProxyPassword, RegistryValueKind.String)
-                registKey.SetValue(UiStrings.KEYNAME_EMERGENCYAUTHENTICATIONTYPE, emergencyAuthenticationType, RegistryValueKind.String)
+                registKey.SetValue(UiStrings.KEYNAME_PROXYADDRESS2, proxyAddress2, RegistryValueKind.String)
+                registKey.SetValue(UiStrings.KEYNAME_PROXYPORT2, proxyPort2, RegistryValueKind.String)
+                registKey.SetValue(UiStrings.KEYNAME_PROXYUSERNAME2, proxyUserName2, RegistryValueKind.String)
+                registKey.SetValue(UiStrings.KEYNAME_PROXYPASSWORD2, proxyPassword2, RegistryValueKind.String)
             End If
 
         Finally
@@ -69,16 +69,16 @@ Public Class RegistrySettings
     End Sub
 
     '概要：レジストリ情報を取得する
-    '引数：isEncrypt 暗号化の有無
+    '引数：useProxy プロキシ使用の有無
     '引数：proxyAddress プロキシアドレス
+    '引数：proxyPort プロキシポート
     '引数：proxyUserName プロキシユーザー名
     '引数：proxyPassword プロキシパスワード
-    '引数：authenticationType プロキシ認証タイプ
-    '引数：proxyLoginErrorState プロキシログイン失敗時の通信終了の有無
-    Public Sub LoadSettings(ByRef isEncrypt As Boolean, ByRef proxyAddress As String, _
-                             ByRef proxyUserName As String, ByRef proxyPassword As String, ByRef authenticationType As String, ByRef proxyLoginErrorState As Boolean, _
-                             Optional ByRef emergencyProxyAddress As String = "", Optional ByRef emergencyProxyUserName As String = "", _
-                             Optional ByRef emergencyProxyPassword As String = "", Optional ByRef emergencyAuthenticationType As String = "", Optional ByRef logLevel As Integer = 0)
+    '引数：userAuth プロキシ認証の有無
+    Public Sub LoadSettings(ByRef useProxy As Boolean, ByRef proxyAddress As String, _
+                             ByRef proxyPort As String, ByRef proxyUserName As String, ByRef proxyPassword As String, ByRef userAuth As Boolean, _
+                             Optional ByRef proxyAddress2 As String = "", Optional ByRef proxyPort2 As String = "", _
+                             Optional ByRef proxyUserName2 As String = "", Optional ByRef proxyPassword2 As String = "", Optional ByRef useNum As Integer = 0)
 
         Dim subKey As RegistryKey = Nothing
         Dim temp_key As RegistryKey = Registry.CurrentUser
@@ -89,39 +89,35 @@ Public Class RegistrySettings
             subKey = temp_key.CreateSubKey(Me.RegistryPath)
         End If
 
-        isEncrypt = subKey.GetValue(UiStrings.KEYNAME_ENCRYPT)
+        useProxy = subKey.GetValue(UiStrings.KEYNAME_PROXYUSE)
         proxyAddress = subKey.GetValue(UiStrings.KEYNAME_PROXYADDRESS)
+        proxyPort = subKey.GetValue(UiStrings.KEYNAME_PROXYPORT)
         proxyUserName = subKey.GetValue(UiStrings.KEYNAME_PROXYUSERNAME)
         proxyPassword = subKey.GetValue(UiStrings.KEYNAME_PROXYPASSWORD)
-        authenticationType = subKey.GetValue(UiStrings.KEYNAME_AUTHENTICATIONTYPE)
-        proxyLoginErrorState = subKey.GetValue(UiStrings.KEYNAME_PROXYLOGINERRORSTATE)
+        userAuth = subKey.GetValue(UiStrings.KEYNAME_USERAUTH)
 
-        emergencyProxyAddress = subKey.GetValue(UiStrings.KEYNAME_EMERGENCYPROXYADDRESS)
-        emergencyProxyUserName = subKey.GetValue(UiStrings.KEYNAME_EMERGENCYPROXYUSERNAME)
-        emergencyProxyPassword = subKey.GetValue(UiStrings.KEYNAME_EMERGENCYPROXYPASSWORD)
-        emergencyAuthenticationType = subKey.GetValue(UiStrings.KEYNAME_EMERGENCYAUTHENTICATIONTYPE)
-        logLevel = subKey.GetValue(UiStrings.KEYNAME_LOGLEVEL)
+        proxyAddress2 = subKey.GetValue(UiStrings.KEYNAME_PROXYADDRESS2)
+        proxyPort2 = subKey.GetValue(UiStrings.KEYNAME_PROXYPORT2)
+        proxyUserName2 = subKey.GetValue(UiStrings.KEYNAME_PROXYUSERNAME2)
+        proxyPassword2 = subKey.GetValue(UiStrings.KEYNAME_PROXYPASSWORD2)
+        useNum = subKey.GetValue(UiStrings.KEYNAME_USENUM)
 
-        Dim sub_keys() As String = subKey.GetSubKeyNames()
-
-        For Each sub_key As String In sub_keys
-        Next
         subKey.Close()
 
     End Sub
-    Public Sub SetLevelValue(ByVal logLevel As Integer)
-        Dim effectiveLogLevel As Integer
+    Public Sub ChangeUseNum(ByVal useNum As Integer)
+        Dim setNo As Integer
 
-        Select Case logLevel
+        Select Case useNum
             Case 0, 1
-                effectiveLogLevel = 2
+                setNo = 2
             Case 2
-                effectiveLogLevel = 1
+                setNo = 1
         End Select
 
         Using registKey As RegistryKey = Registry.CurrentUser.CreateSubKey(Me.RegistryPath)
 
-            registKey.SetValue(UiStrings.KEYNAME_LOGLEVEL, effectiveLogLevel, RegistryValueKind.DWord)
+            registKey.SetValue(UiStrings.KEYNAME_USENUM, setNo, RegistryValueKind.DWord)
 
         End Using
 
@@ -129,7 +125,7 @@ Public Class RegistrySettings
 
 
     '  Expect100Continue
-    Public Function ReadEnabledState() As Boolean
+    Public Function GetExpect100Continue() As Boolean
         Dim result As Boolean
         Dim temp_key As RegistryKey = Registry.CurrentUser
 
@@ -151,7 +147,7 @@ Public Class RegistrySettings
     End Function
 
 
-    Public Sub SetEnabledFlag(ByVal isEnabled As Boolean)
+    Public Sub SetExpect100Continue(ByVal isEnabled As Boolean)
         Using registKey As RegistryKey = Registry.CurrentUser.CreateSubKey(Me.RegistryPath)
 
             registKey.SetValue(UiStrings.KEYNAME_EXPECT100CONTINUE, CInt(isEnabled), RegistryValueKind.DWord)
@@ -163,36 +159,36 @@ Public Class RegistrySettings
     '概要：全てのプロキシ設定
     Structure SettingsData
 
-        '概要：暗号化の有無
+        '概要：プロキシ使用の有無
         Friend IsEnabled As Boolean
 
         '概要：プロキシアドレス
-        Friend Name As String
+        Friend Address As String
+
+        '概要：プロキシポート
+        Friend Port As String
 
         '概要：プロキシユーザー名
-        Friend Source As String
+        Friend UserName As String
 
         '概要：プロキシパスワード
-        Friend Version As String
+        Friend Password As String
 
-        '概要：プロキシ認証タイプ
-        Friend Url As String
-
-        '概要：プロキシログイン失敗時の通信終了の有無
-        Friend IsActive As Boolean
+        '概要：プロキシ認証の有無
+        Friend UserAuth As Boolean
 
         '概要：非常時プロキシアドレス
-        Friend Filter As String
+        Friend Address2 As String
+
+        '概要：非常時プロキシポート
+        Friend Port2 As String
 
         '概要：非常時プロキシユーザー名
-        Friend Label As String
+        Friend UserName2 As String
 
         '概要：非常時プロキシパスワード
-        Friend Detail As String
-
-        '概要：非常時プロキシ認証タイプ
-        Friend Note As String
-        Friend Level As Integer
+        Friend Password2 As String
+        Friend UseNum As Integer
 
     End Structure
 

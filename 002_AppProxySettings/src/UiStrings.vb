@@ -4,17 +4,17 @@
 Friend NotInheritable Class UiStrings
 
     'レジストリの値の名前（SysaLio の ProxyRegistry と同じもの）
-    Friend Const KEYNAME_ENCRYPT As String = SysaLio.ProxyRegistryName.UseName
+    Friend Const KEYNAME_PROXYUSE As String = SysaLio.ProxyRegistryName.UseName
     Friend Const KEYNAME_PROXYADDRESS As String = SysaLio.ProxyRegistryName.ProxyServer
-    Friend Const KEYNAME_PROXYUSERNAME As String = SysaLio.ProxyRegistryName.ProxyPort
-    Friend Const KEYNAME_PROXYPASSWORD As String = SysaLio.ProxyRegistryName.UserName
-    Friend Const KEYNAME_AUTHENTICATIONTYPE As String = SysaLio.ProxyRegistryName.Password
-    Friend Const KEYNAME_PROXYLOGINERRORSTATE As String = SysaLio.ProxyRegistryName.UserAuth
-    Friend Const KEYNAME_EMERGENCYPROXYADDRESS As String = SysaLio.ProxyRegistryName.Address2
-    Friend Const KEYNAME_EMERGENCYPROXYUSERNAME As String = SysaLio.ProxyRegistryName.Port2
-    Friend Const KEYNAME_EMERGENCYPROXYPASSWORD As String = SysaLio.ProxyRegistryName.UserName2
-    Friend Const KEYNAME_EMERGENCYAUTHENTICATIONTYPE As String = SysaLio.ProxyRegistryName.Password2
-    Friend Const KEYNAME_LOGLEVEL As String = SysaLio.ProxyRegistryName.UseNum
+    Friend Const KEYNAME_PROXYPORT As String = SysaLio.ProxyRegistryName.ProxyPort
+    Friend Const KEYNAME_PROXYUSERNAME As String = SysaLio.ProxyRegistryName.UserName
+    Friend Const KEYNAME_PROXYPASSWORD As String = SysaLio.ProxyRegistryName.Password
+    Friend Const KEYNAME_USERAUTH As String = SysaLio.ProxyRegistryName.UserAuth
+    Friend Const KEYNAME_PROXYADDRESS2 As String = SysaLio.ProxyRegistryName.Address2
+    Friend Const KEYNAME_PROXYPORT2 As String = SysaLio.ProxyRegistryName.Port2
+    Friend Const KEYNAME_PROXYUSERNAME2 As String = SysaLio.ProxyRegistryName.UserName2
+    Friend Const KEYNAME_PROXYPASSWORD2 As String = SysaLio.ProxyRegistryName.Password2
+    Friend Const KEYNAME_USENUM As String = SysaLio.ProxyRegistryName.UseNum
     Friend Const KEYNAME_EXPECT100CONTINUE As String = SysaLio.ProxyRegistry.Expect100Continue
 
     'プロキシ設定を保存するレジストリキー（SysaLio の環境チェックが読むキー）
