@@ -105,7 +105,7 @@ Public Class ProxySettingsForm
     Private Sub TxtPort_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TxtPort.KeyPress
         ' Only the digits 0 to 9 and Backspace get through; every other key is swallowed.
         If (e.KeyChar < Chr(Keys.D0) Or Chr(Keys.D9) < e.KeyChar) And _
-            CStr(e.KeyChar) <> Chr(Keys.Back) Then
+            e.KeyChar <> Chr(Keys.Back) Then
             e.Handled = True
             Return
         End If

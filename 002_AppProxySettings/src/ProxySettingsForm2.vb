@@ -9,13 +9,13 @@ Public Class ProxySettingsForm2
     ''' Setting_EVVAVOProxy holds the values last loaded or saved, for the unsaved-change check on
     ''' closing.
     ''' </summary>
-    Dim P143 As New RegistrySettings
+    Dim ProxyControl As New RegistrySettings
     Dim Setting_EVVAVOProxy As RegistrySettings.SettingsData
 
     Private Sub Form_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         Me.Icon = AppIcons.ar()
         Me.Text = Me.Text.Replace(My.Resources.WinText2, My.Application.Info.Version.ToString)
-        PrevVisible()
+        SetData()
     End Sub
 
     Private Sub Form_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
@@ -43,8 +43,8 @@ Public Class ProxySettingsForm2
     End Sub
 
     Private Sub BtnSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnSave.Click
-        If CheckData1() = False Then Exit Sub
-        P143.SaveSettings(ChkProxyUse.Checked, TxtAddress.Text, TxtPort.Text, TxtUserName.Text, TxtPassword.Text, True, TxtAddress2.Text, TxtPort2.Text, TxtUserName2.Text, TxtPassword2.Text)
+        If CheckInputValue() = False Then Exit Sub
+        ProxyControl.SaveSettings(ChkProxyUse.Checked, TxtAddress.Text, TxtPort.Text, TxtUserName.Text, TxtPassword.Text, True, TxtAddress2.Text, TxtPort2.Text, TxtUserName2.Text, TxtPassword2.Text)
         MessageBox.Show(My.Resources.Message18, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Information)
         ' The snapshot is refreshed only after a successful save, so closing right after saving
         ' asks nothing.
@@ -60,13 +60,13 @@ Public Class ProxySettingsForm2
     End Sub
 
     Private Sub ChkProxyUse_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ChkProxyUse.CheckedChanged
-        PrevConfigFunc(ChkProxyUse.Checked)
+        SetProxyServerUseControl(ChkProxyUse.Checked)
     End Sub
 
     Private Sub TxtPort_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TxtPort.KeyPress, TxtPort2.KeyPress
         ' Only the digits 0 to 9 and backspace are let through; every other typed character is
         ' discarded.
-        If (e.KeyChar < Microsoft.VisualBasic.ChrW(48) Or e.KeyChar > Microsoft.VisualBasic.ChrW(57)) And e.KeyChar <> Microsoft.VisualBasic.ChrW(8) Then
+        If (e.KeyChar < ChrW(Keys.D0) Or e.KeyChar > ChrW(Keys.D9)) And e.KeyChar <> ChrW(Keys.Back) Then
             e.Handled = True
             Exit Sub
         End If
@@ -76,15 +76,15 @@ Public Class ProxySettingsForm2
     ''' <summary>
     ''' データの読み込み
     ''' </summary>
-    Private Sub PrevVisible()
+    Private Sub SetData()
 
         ' The path must be set before LoadSettings reads the stored values.
-        P143.RegistryPath = ProductInfo.ArchiveFilePath
+        ProxyControl.RegistryPath = ProductInfo.ArchiveFilePath
 
         'プロキシサーバー情報の読み込み
-        P143.LoadSettings(Setting_EVVAVOProxy.IsEnabled, Setting_EVVAVOProxy.Address, Setting_EVVAVOProxy.Port, Setting_EVVAVOProxy.UserName, Setting_EVVAVOProxy.Password, Setting_EVVAVOProxy.UserAuth, Setting_EVVAVOProxy.Address2, Setting_EVVAVOProxy.Port2, Setting_EVVAVOProxy.UserName2, Setting_EVVAVOProxy.Password2, Setting_EVVAVOProxy.UseNum)
-        ' Setting Checked raises CheckedChanged only when the value changes, so PrevConfigFunc is
-        ' also called explicitly below to cover an unchanged state.
+        ProxyControl.LoadSettings(Setting_EVVAVOProxy.IsEnabled, Setting_EVVAVOProxy.Address, Setting_EVVAVOProxy.Port, Setting_EVVAVOProxy.UserName, Setting_EVVAVOProxy.Password, Setting_EVVAVOProxy.UserAuth, Setting_EVVAVOProxy.Address2, Setting_EVVAVOProxy.Port2, Setting_EVVAVOProxy.UserName2, Setting_EVVAVOProxy.Password2, Setting_EVVAVOProxy.UseNum)
+        ' Setting Checked raises CheckedChanged only when the value changes, so
+        ' SetProxyServerUseControl is also called explicitly below to cover an unchanged state.
         ChkProxyUse.Checked = Setting_EVVAVOProxy.IsEnabled
         TxtAddress.Text = Setting_EVVAVOProxy.Address
         TxtPort.Text = Setting_EVVAVOProxy.Port
@@ -96,31 +96,31 @@ Public Class ProxySettingsForm2
         TxtPassword2.Text = Setting_EVVAVOProxy.Password2
 
         '有効・無効の制御
-        PrevConfigFunc(ChkProxyUse.Checked)
+        SetProxyServerUseControl(ChkProxyUse.Checked)
 
     End Sub
 
     ''' <summary>
     ''' 画面上の有効・無効を変更する
     ''' </summary>
-    Private Sub PrevConfigFunc(ByVal Visibled As Boolean)
+    Private Sub SetProxyServerUseControl(ByVal isEnabled As Boolean)
 
-        TxtAddress.Enabled = Visibled
-        TxtPort.Enabled = Visibled
-        TxtUserName.Enabled = Visibled
-        TxtPassword.Enabled = Visibled
+        TxtAddress.Enabled = isEnabled
+        TxtPort.Enabled = isEnabled
+        TxtUserName.Enabled = isEnabled
+        TxtPassword.Enabled = isEnabled
 
-        TxtAddress2.Enabled = Visibled
-        TxtPort2.Enabled = Visibled
-        TxtUserName2.Enabled = Visibled
-        TxtPassword2.Enabled = Visibled
+        TxtAddress2.Enabled = isEnabled
+        TxtPort2.Enabled = isEnabled
+        TxtUserName2.Enabled = isEnabled
+        TxtPassword2.Enabled = isEnabled
 
     End Sub
 
     ''' <summary>
     ''' 入力データのチェック
     ''' </summary>
-    Private Function CheckData1() As Boolean
+    Private Function CheckInputValue() As Boolean
 
         'プロキシを使用しなければ、保存へ
         If ChkProxyUse.Checked = False Then Return True
@@ -152,32 +152,32 @@ Public Class ProxySettingsForm2
         End If
 
         ' 1 means the missing field is in the HTTP group, 2 in the HTTPS group.
-        Dim BTab As Integer = 1
-        Dim TempText As String = ""
+        Dim GroupNo As Integer = 1
+        Dim LabelText As String = ""
 
 
         '入力文字が無い項目があるかをチェック　1つ目
         If TxtAddress.Text = "" Then
             ' Only the first empty field is reported, checked in the order address, port, user
             ' name, password.
-            TempText = LblAddress.Text
+            LabelText = LblAddress.Text
         ElseIf TxtPort.Text = "" Then
-            TempText = LblPort.Text
+            LabelText = LblPort.Text
         ElseIf TxtUserName.Text = "" Then
-            TempText = LblUserName.Text
+            LabelText = LblUserName.Text
         ElseIf TxtPassword.Text = "" Then
-            TempText = LblPassword.Text
+            LabelText = LblPassword.Text
         Else
             '入力文字が無い項目があるかをチェック　2つ目
-            BTab = 2
+            GroupNo = 2
             If TxtAddress2.Text = "" Then
-                TempText = LblAddress2.Text
+                LabelText = LblAddress2.Text
             ElseIf TxtPort2.Text = "" Then
-                TempText = LblPort2.Text
+                LabelText = LblPort2.Text
             ElseIf TxtUserName2.Text = "" Then
-                TempText = LblUserName2.Text
+                LabelText = LblUserName2.Text
             ElseIf TxtPassword2.Text = "" Then
-                TempText = LblPassword2.Text
+                LabelText = LblPassword2.Text
             Else
                 ' Both groups are complete.
                 Return True
@@ -186,7 +186,7 @@ Public Class ProxySettingsForm2
 
         Dim msgText As String
 
-        Select Case BTab
+        Select Case GroupNo
             Case 1
                 msgText = GrpProxy1.Text
             Case 2
@@ -194,7 +194,7 @@ Public Class ProxySettingsForm2
         End Select
         ' The message is the group title, then Message2, then the field label, then dx().
         msgText = msgText + My.Resources.Message2
-        msgText = msgText + TempText
+        msgText = msgText + LabelText
         msgText = msgText + UiStrings.dx()
 
         MessageBox.Show(msgText, _
