@@ -4,8 +4,8 @@ Public Class ProxySettingsForm
 
     Private Sub FrmProxyServer_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         '設定値読み込み
-        Me.Icon = AppIcons.MAIN
-        Me.Text = Me.Text.Replace(MyData.title000, Vbucommon.ReadIniTitle)
+        Me.Icon = SysaLio.CommonClass.SetFormIcon
+        Me.Text = Me.Text.Replace(UiStrings.TitleIniPart, Vbucommon.ReadIniTitle)
         Call Me.SetData()
     End Sub
 
@@ -19,7 +19,7 @@ Public Class ProxySettingsForm
         FormDefValue.Password <> TxtPassword.Text Or _
         FormDefValue.UserAuth <> ChkUserAuth.Checked Then
             ' Answering No keeps the dialog open; Yes closes it without saving.
-            If MessageBox.Show(MyData.msg154, Me.Text, MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.No Then
+            If MessageBox.Show(My.Resources.UnsavedCloseQuestion, Me.Text, MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.No Then
                 e.Cancel = True
             End If
         End If
@@ -63,7 +63,7 @@ Public Class ProxySettingsForm
     Private Sub BtnSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnSave.Click
         If CheckInputvalue() = True Then
             ProxyControl.SaveSettings(ChkProxyUse.Checked, TxtAddress.Text, TxtPort.Text, TxtUserName.Text, TxtPassword.Text, ChkUserAuth.Checked, "", "", "", "")
-            MessageBox.Show(MyData.msg156, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Information)
+            MessageBox.Show(My.Resources.SavedMessage, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Information)
             ' Refresh the baseline so closing right after a save does not ask about unsaved
             ' changes.
             FormDefValue.IsEnabled = ChkProxyUse.Checked
@@ -136,7 +136,7 @@ Public Class ProxySettingsForm
         Else
             Return True
         End If
-        msg = msg & MyData.msg153
+        msg = msg & UiStrings.PleaseEnter()
         MessageBox.Show(msg, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         Return False
     End Function

@@ -13,8 +13,8 @@ Public Class ProxySettingsForm2
     Dim Setting_EVVAVOProxy As RegistrySettings.SettingsData
 
     Private Sub Form_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
-        Me.Icon = AppIcons.ar()
-        Me.Text = Me.Text.Replace(My.Resources.WinText2, My.Application.Info.Version.ToString)
+        Me.Icon = SysaLio.CommonClass.SetFormIcon()
+        Me.Text = Me.Text.Replace(My.Resources.TitleVersionPart, My.Application.Info.Version.ToString)
         SetData()
     End Sub
 
@@ -31,7 +31,7 @@ Public Class ProxySettingsForm2
            Setting_EVVAVOProxy.UserName2 <> TxtUserName2.Text Or _
            Setting_EVVAVOProxy.Password2 <> TxtPassword2.Text Then
             ' Answering No cancels the close and keeps the edits on screen.
-            If MessageBox.Show(My.Resources.Message19, Me.Text, MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.No Then
+            If MessageBox.Show(My.Resources.UnsavedCloseQuestion, Me.Text, MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.No Then
                 e.Cancel = True
                 Exit Sub
             End If
@@ -45,7 +45,7 @@ Public Class ProxySettingsForm2
     Private Sub BtnSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnSave.Click
         If CheckInputValue() = False Then Exit Sub
         ProxyControl.SaveSettings(ChkProxyUse.Checked, TxtAddress.Text, TxtPort.Text, TxtUserName.Text, TxtPassword.Text, True, TxtAddress2.Text, TxtPort2.Text, TxtUserName2.Text, TxtPassword2.Text)
-        MessageBox.Show(My.Resources.Message18, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Information)
+        MessageBox.Show(My.Resources.SavedMessage, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Information)
         ' The snapshot is refreshed only after a successful save, so closing right after saving
         ' asks nothing.
         Setting_EVVAVOProxy.IsEnabled = ChkProxyUse.Checked
@@ -192,10 +192,11 @@ Public Class ProxySettingsForm2
             Case 2
                 msgText = GrpProxy2.Text
         End Select
-        ' The message is the group title, then Message2, then the field label, then dx().
-        msgText = msgText + My.Resources.Message2
+        ' The message is the group title, then GroupFieldJoiner, then the field label, then
+        ' PleaseEnter().
+        msgText = msgText + My.Resources.GroupFieldJoiner
         msgText = msgText + LabelText
-        msgText = msgText + UiStrings.dx()
+        msgText = msgText + UiStrings.PleaseEnter()
 
         MessageBox.Show(msgText, _
                         Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)

@@ -17,6 +17,9 @@ Friend NotInheritable Class UiStrings
     Friend Const KEYNAME_USENUM As String = SysaLio.ProxyRegistryName.UseNum
     Friend Const KEYNAME_EXPECT100CONTINUE As String = SysaLio.ProxyRegistry.Expect100Continue
 
+    ''' <summary>ProxySettingsForm のタイトルのうち、INI ファイルのタイトルに置き換える部分</summary>
+    Friend Const TitleIniPart As String = "プロキシサーバ"
+
     'プロキシ設定を保存するレジストリキー（SysaLio の環境チェックが読むキー）
     Friend Shared ReadOnly ArchiveFilePath As String = EvvavoLicenseAdmin.ProductInfo.TempFilePath
 
@@ -43,7 +46,7 @@ Friend NotInheritable Class UiStrings
     ''' <summary>
     ''' 未入力の項目を知らせるメッセージの結び
     ''' </summary>
-    Friend Shared Function dx() As String
+    Friend Shared Function PleaseEnter() As String
         Return "を入力してください。"
     End Function
 

@@ -32,36 +32,36 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized string similar to の.
         '''</summary>
-        Friend ReadOnly Property Message2() As String
+        Friend ReadOnly Property GroupFieldJoiner() As String
             Get
-                Return ResourceManager.GetString("Message2", resourceCulture)
+                Return ResourceManager.GetString("GroupFieldJoiner", resourceCulture)
             End Get
         End Property
         
         '''<summary>
         '''  Looks up a localized string similar to 設定を保存しました。.
         '''</summary>
-        Friend ReadOnly Property Message18() As String
+        Friend ReadOnly Property SavedMessage() As String
             Get
-                Return ResourceManager.GetString("Message18", resourceCulture)
+                Return ResourceManager.GetString("SavedMessage", resourceCulture)
             End Get
         End Property
         
         '''<summary>
         '''  Looks up a localized string similar to 変更が保存されていません。閉じてもよろしいですか？.
         '''</summary>
-        Friend ReadOnly Property Message19() As String
+        Friend ReadOnly Property UnsavedCloseQuestion() As String
             Get
-                Return ResourceManager.GetString("Message19", resourceCulture)
+                Return ResourceManager.GetString("UnsavedCloseQuestion", resourceCulture)
             End Get
         End Property
         
         '''<summary>
         '''  Looks up a localized string similar to 設定.
         '''</summary>
-        Friend ReadOnly Property WinText2() As String
+        Friend ReadOnly Property TitleVersionPart() As String
             Get
-                Return ResourceManager.GetString("WinText2", resourceCulture)
+                Return ResourceManager.GetString("TitleVersionPart", resourceCulture)
             End Get
         End Property
     End Module
