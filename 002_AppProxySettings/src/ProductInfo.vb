@@ -41,14 +41,14 @@ Friend Class ProductInfo
     Friend Shared ReadOnly ProgramFilesPath As String = _
         System.Environment.GetFolderPath(Environment.SpecialFolder.ProgramFiles) & UiStrings.InstallPath
 
-    Friend Shared ReadOnly ClientFolderName As String = UiStrings.DbFileName
+    Friend Shared ReadOnly ClientFolderName As String = UiStrings.ClientFolderName
 
-    Friend Shared ReadOnly ClientFolderPath As String = UiStrings.CallbackAppName
+    Friend Shared ReadOnly ClientFolderPath As String = UiStrings.ClientFolderPath
 
 
     Friend Shared ReadOnly IsDebug As Boolean = False
 
-    Friend Shared ReadOnly LogFileName As String = UiStrings.RegistryKeyName
+    Friend Shared ReadOnly LogFileName As String = UiStrings.LogFileName
 
     Friend Shared ReadOnly UserDataPath As String = _
         System.Environment.GetFolderPath(Environment.SpecialFolder.Personal) & UiStrings.UserDataFolder

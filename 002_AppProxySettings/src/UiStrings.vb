@@ -24,9 +24,9 @@ Friend NotInheritable Class UiStrings
     Friend Shared ReadOnly ArchiveFilePath As String = EvvavoLicenseAdmin.ProductInfo.TempFilePath
 
     Friend Const InstallPath As String = "\Client"
-    Friend Const DbFileName As String = "Client"
-    Friend Const CallbackAppName As String = "Client"
-    Friend Const RegistryKeyName As String = "Client.log"
+    Friend Const ClientFolderName As String = "Client"
+    Friend Const ClientFolderPath As String = "Client"
+    Friend Const LogFileName As String = "Client.log"
     Friend Const UserDataFolder As String = "\Client"
     Friend Const ConfigFileName As String = "Client.config"
     Friend Const ConfigFilePath As String = "Config"
