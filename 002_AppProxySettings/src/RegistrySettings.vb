@@ -81,12 +81,11 @@ Public Class RegistrySettings
                              Optional ByRef proxyUserName2 As String = "", Optional ByRef proxyPassword2 As String = "", Optional ByRef useNum As Integer = 0)
 
         Dim subKey As RegistryKey = Nothing
-        Dim temp_key As RegistryKey = Registry.CurrentUser
 
-        subKey = temp_key.OpenSubKey(Me.RegistryPath, True)
+        subKey = Registry.CurrentUser.OpenSubKey(Me.RegistryPath, True)
 
         If subKey Is Nothing Then
-            subKey = temp_key.CreateSubKey(Me.RegistryPath)
+            subKey = Registry.CurrentUser.CreateSubKey(Me.RegistryPath)
         End If
 
         useProxy = subKey.GetValue(UiStrings.KEYNAME_PROXYUSE)
@@ -127,12 +126,11 @@ Public Class RegistrySettings
     '  Expect100Continue
     Public Function GetExpect100Continue() As Boolean
         Dim result As Boolean
-        Dim temp_key As RegistryKey = Registry.CurrentUser
 
-        Dim subKey As RegistryKey = temp_key.OpenSubKey(Me.RegistryPath, True)
+        Dim subKey As RegistryKey = Registry.CurrentUser.OpenSubKey(Me.RegistryPath, True)
 
         If subKey Is Nothing Then
-            subKey = temp_key.CreateSubKey(Me.RegistryPath)
+            subKey = Registry.CurrentUser.CreateSubKey(Me.RegistryPath)
         End If
 
         If subKey.GetValue(UiStrings.KEYNAME_EXPECT100CONTINUE) Is Nothing Then
